@@ -563,6 +563,7 @@ Partial Public Class frmCheck5
 			ProgressBar.Value = 0
 			ProgressBar.Maximum = lv5.SelectedItems.Count
 			ProgressBar.Visible = True
+			SS_CancelOperation.Visible = True
 			'
 			For Each itm In lv5.SelectedItems
 
@@ -580,6 +581,7 @@ Partial Public Class frmCheck5
 			'
 			ProgressBar.Value = 0
 			ProgressBar.Visible = False
+			SS_CancelOperation.Visible = False
 			'
 		Catch ex As Exception
 			MsgBox("An error occurred while performing this action:" _
@@ -700,7 +702,7 @@ Partial Public Class frmCheck5
 						& vbNewLine & "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Error Deleting File")
 				End Try
 				'
-				If Me.ItemIsMonitored(lvItem.Index) Then
+				If Not Me.ItemIsMonitored(lvItem.Index) Then
 					lvItem.Remove()
 				End If
 				'

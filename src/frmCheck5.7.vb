@@ -143,6 +143,143 @@ Partial Public Class frmCheck5
 
 #End Region
 
+#Region "File List"
+
+    Private Sub mnuFileList_AddFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_AddFiles.Click, mnuFileListRtClick_AddFiles.Click
+        If OpenFileDialog.ShowDialog(Me) = DialogResult.OK Then AddFileListToGrid(OpenFileDialog.FileNames, csIcon_File)
+    End Sub
+
+    Private Sub mnuFileList_AddFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_AddFolder.Click, mnuFileListRtClick_AddFolder.Click
+        If FolderBrowserDialog.ShowDialog(Me) = DialogResult.OK Then AddFolderToGrid(FolderBrowserDialog.SelectedPath, csIcon_File)
+    End Sub
+
+    Private Sub FileListToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileListToolStripMenuItem.Click, FileListToolStripMenuItem.MouseUp
+        ConfigureFileListGridMenu()
+    End Sub
+
+    Private Sub mnuFileList_ChangeCreated_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_ChangeCreated.Click, mnuFileListRtClick_ChangeCreated.Click
+        ChangeSelectedFileDates(ciColCreated)
+    End Sub
+
+    Private Sub mnuFileList_ChangeAccessed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_ChangeAccessed.Click, mnuFileListRtClick_ChangeAccessed.Click
+        ChangeSelectedFileDates(ciColAccessed)
+    End Sub
+
+    Private Sub mnuFileList_ChangeModified_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_ChangeModified.Click, mnuFileListRtClick_ChangeModified.Click
+        ChangeSelectedFileDates(ciColMod)
+    End Sub
+
+    Private Sub mnuFileList_CopyCreatedToMod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_CopyCreatedToMod.Click, mnuFileListRtClick_CopyCreatedToMod.Click
+        Dim itm As ListViewItem
+        For Each itm In lv5.SelectedItems
+            SetFileDate(itm, ciColMod, IO.File.GetCreationTime(itm.SubItems(ciColPath).Text & itm.SubItems(ciColName).Text))
+        Next
+    End Sub
+
+    Private Sub mnuFileList_CopyModToCreated_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_CopyModToCreated.Click, mnuFileListRtClick_CopyModToCreated.Click
+        Dim itm As ListViewItem
+        For Each itm In lv5.SelectedItems
+            SetFileDate(itm, ciColCreated, IO.File.GetLastWriteTime(itm.SubItems(ciColPath).Text & itm.SubItems(ciColName).Text))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Asks for a date and gives it to every selected file in the date column iDateCol. A Cancel or
+    ''' an empty answer changes nothing; text that is not a date is refused.
+    ''' </summary>
+    Private Sub ChangeSelectedFileDates(ByVal iDateCol As Integer)
+        Dim sDate As String
+        Dim itm As ListViewItem
+
+        If lv5.SelectedItems.Count = 0 Then
+            MsgBox("You must select one or more rows to change the date of.", MsgBoxStyle.Information, "No Rows Selected")
+            Exit Sub
+        End If
+
+        sDate = InputBox("Enter the new " & lv5.Columns(iDateCol).Text.ToLower & ":", _
+                         "Change " & lv5.Columns(iDateCol).Text, lv5.SelectedItems(0).SubItems(iDateCol).Text).Trim
+        If sDate = "" Then Exit Sub
+        If Not IsDate(sDate) Then
+            MsgBox("'" & sDate & "' is not a date.", MsgBoxStyle.Exclamation, "Invalid Date")
+            Exit Sub
+        End If
+
+        For Each itm In lv5.SelectedItems
+            SetFileDate(itm, iDateCol, CDate(sDate))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Sets the date of the row's file that column iDateCol shows, then refreshes the row.
+    ''' </summary>
+    Private Sub SetFileDate(ByVal itm As ListViewItem, ByVal iDateCol As Integer, ByVal dDate As Date)
+        Dim sFile As String = itm.SubItems(ciColPath).Text & itm.SubItems(ciColName).Text
+
+        Try
+            Select Case iDateCol
+                Case ciColCreated
+                    IO.File.SetCreationTime(sFile, dDate)
+                Case ciColMod
+                    IO.File.SetLastWriteTime(sFile, dDate)
+                Case ciColAccessed
+                    IO.File.SetLastAccessTime(sFile, dDate)
+            End Select
+            CalculateLineData(itm)
+        Catch ex As Exception
+            MsgBox("An error occurred while changing the date of '" & sFile & "':" _
+                & vbNewLine & "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Error Changing Date")
+        End Try
+    End Sub
+
+    Private Sub mnuFile_Export_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_Export.Click
+        If SaveFileDialog.ShowDialog(Me) = DialogResult.OK Then ExportGrid(SaveFileDialog.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Writes every grid row to the text file, one line a row, its columns after the icon column
+    ''' separated by tabs.
+    ''' </summary>
+    Friend Sub ExportGrid(ByVal sFile As String)
+        Dim itm As ListViewItem
+        Dim i As Integer
+
+        Try
+            Using oWriter As New IO.StreamWriter(sFile, False)
+                For Each itm In lv5.Items
+                    For i = 1 To lv5.Columns.Count - 1
+                        oWriter.Write(itm.SubItems(i).Text & If(i < lv5.Columns.Count - 1, vbTab, vbNewLine))
+                    Next
+                Next
+            End Using
+        Catch ex As Exception
+            MsgBox("An error occurred while exporting the grid:" _
+                & vbNewLine & "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Error Exporting Grid")
+        End Try
+    End Sub
+
+    Private Sub mnuFils_QuickSum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFils_QuickSum.Click
+        OpenFileDialog.Multiselect = False
+        If OpenFileDialog.ShowDialog(Me) = DialogResult.OK Then ShowQuickChecksum(OpenFileDialog.FileName)
+        OpenFileDialog.Multiselect = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the file's checksum and details without adding it to the grid.
+    ''' </summary>
+    Friend Sub ShowQuickChecksum(ByVal sFile As String)
+        Dim oFileInfo As New IO.FileInfo(sFile)
+
+        MsgBox("File: " & oFileInfo.FullName & vbNewLine & vbNewLine _
+            & "MD5 checksum: " & ChecksumMD5(sFile) & vbNewLine _
+            & "Size: " & FileSizeDynamicText(oFileInfo.Length.ToString, True) & " (" & oFileInfo.Length & " bytes)" & vbNewLine _
+            & "Created: " & oFileInfo.CreationTime.ToString & vbNewLine _
+            & "Modified: " & oFileInfo.LastWriteTime.ToString & vbNewLine _
+            & "Accessed: " & oFileInfo.LastAccessTime.ToString & vbNewLine _
+            & "Attributes: " & GetFileAttribs(oFileInfo), MsgBoxStyle.Information, "Quick File Checksum")
+    End Sub
+
+#End Region
+
 #Region "Folder Monitor"
 
     ''' <summary>
