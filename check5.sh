@@ -22,6 +22,11 @@ install_missing() {
 build() {
   install_missing
   dotnet build "$root/tests/Check5.Tests.vbproj" -nologo -v q
+  # The stand-ins of stubs/: shell32.dll and wininet.dll as native libraries, and the update server.
+  mkdir -p "$root/stubs/lib"
+  gcc -shared -fPIC -O2 -o "$root/stubs/lib/libshell32.so" "$root/stubs/shell32.c"
+  gcc -shared -fPIC -O2 -o "$root/stubs/lib/libwininet.so" "$root/stubs/wininet.c"
+  dotnet build "$root/stubs/UpdateServer/UpdateServer.vbproj" -nologo -v q
 }
 
 # The stand-ins of stubs/ that the program needs at run time: where Mono finds the native
