@@ -300,6 +300,63 @@ Partial Public Class frmCheck5
         ConfigureFolderMonitorMenu()
     End Sub
 
+    Private Sub mnuFolderMon_AddToMonitor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFolderMon_AddToMonitor.Click, mnuFolderMonRtClick_Add.Click
+        If FolderBrowserDialog.ShowDialog(Me) = DialogResult.OK Then AddMonitoredFolder(FolderBrowserDialog.SelectedPath)
+    End Sub
+
+    Private Sub mnuFolderMon_Remove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFolderMon_Remove.Click, mnuFolderMon_Remove.MouseUp
+        ConfigureFolderMonitorMenu()
+    End Sub
+
+    ''' <summary>
+    ''' Stops the watcher of each selected folder and takes its files out of the grid.
+    ''' </summary>
+    Private Sub mnuFolderMon_RemoveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFolderMon_RemoveFolder.Click, mnuFolderMonRtClick_Remove.Click
+        Dim liFolder, itm As ListViewItem
+
+        For Each liFolder In lvMonitor.SelectedItems
+            oFSW.RemoveFolderFromMonitor(liFolder.Text)
+            ' A copy of the rows: Mono's enumerator skips the row after one that is removed.
+            For Each itm In lv5.Items.Cast(Of ListViewItem).ToArray
+                If RowIsInFolder(itm, liFolder.Text) Then itm.Remove()
+            Next
+            liFolder.Remove()
+        Next
+
+        SS_Grid.Text = csStat_Grid & lv5.Items.Count.ToString
+        ConfigureFolderMonitorMenu()
+        ConfigureFileListGridMenu()
+    End Sub
+
+    Private Sub mnuFolderMon_SelectFileFromFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFolderMon_SelectFileFromFolder.Click, mnuFolderMonRtClick_SelectFilesFromFolder.Click
+        Dim itm, liFolder As ListViewItem
+
+        For Each itm In lv5.Items
+            itm.Selected = False
+            For Each liFolder In lvMonitor.SelectedItems
+                If RowIsInFolder(itm, liFolder.Text) Then itm.Selected = True
+            Next
+        Next
+        ConfigureFileListGridMenu()
+    End Sub
+
+    Private Sub mnuFolderMon_OpenFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFolderMon_OpenFolder.Click, mnuFolderMonRtClick_OpenFolder.Click, lvMonitor.DoubleClick
+        Dim liFolder As ListViewItem
+
+        For Each liFolder In lvMonitor.SelectedItems
+            OpenFolder(liFolder.Text)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' True when the row came through the monitored folder sFolder, from the folder itself or one
+    ''' below it.
+    ''' </summary>
+    Private Function RowIsInFolder(ByVal itm As ListViewItem, ByVal sFolder As String) As Boolean
+        Return ItemIsMonitored(itm.Index) AndAlso _
+            itm.SubItems(ciColPath).Text.StartsWith(sFolder.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar)
+    End Function
+
 #End Region
 
 #Region "Event Logging"

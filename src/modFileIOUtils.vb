@@ -481,10 +481,10 @@ LocErr:
 	'=============================================================================
 	Friend Sub OpenFolder(ByVal sFolderPath As String)
 		On Error Resume Next
-		' Missing folders are skipped silently. Process.Start opens an existing folder through the
-		' shell, and any error it raises is ignored.
+		' Missing folders are skipped silently. An existing folder is opened through the shell, and
+		' any error it gives is ignored.
 		If System.IO.Directory.Exists(sFolderPath) Then
-			System.Diagnostics.Process.Start(sFolderPath)
+			WinExecute(0, "open", sFolderPath, "", sFolderPath, SW_NORMAL, False)
 		End If
 	End Sub
 	

@@ -39,6 +39,19 @@ Module TestHost
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Points the shell's stand-in (stubs/shell32.c) at a script that writes what it is given to
+    ''' the file whose name is returned, instead of the desktop's opener.
+    ''' </summary>
+    Friend Function RecordOpener() As String
+        Dim sFolder As String = NewTempFolder()
+        Dim sRecord As String = IO.Path.Combine(sFolder, "opened.txt")
+        Dim sOpener As String = WriteFile(sFolder, "opener.sh", "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & sRecord & "'" & vbLf)
+        Process.Start("chmod", "+x " & sOpener).WaitForExit()
+        Environment.SetEnvironmentVariable("CHECK5_OPENER", sOpener)
+        Return sRecord
+    End Function
+
     Friend Function NewTempFolder() As String
         Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "check5test_" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(sFolder)
