@@ -44,7 +44,7 @@ case "${1:-}" in
     runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/nunit.consolerunner/*/tools | tail -n 1)
     export HOME=$(mktemp -d)
     cd "$root/tests/bin/Debug/net48"
-    xvfb-run -a mono "$runner/nunit3-console.exe" Check5.Tests.dll --inprocess --workers=0 --noresult
+    timeout 1800 xvfb-run -a mono "$runner/nunit3-console.exe" Check5.Tests.dll --inprocess --workers=0 --noresult
     ;;
   start)
     [ -f "$exe" ] || build

@@ -382,6 +382,46 @@ Partial Public Class frmCheck5
         Return False
     End Function
 
+    ''' <summary>
+    ''' Keeps the folder the box shows when the user enters it, so that closing the menu checks
+    ''' only a folder that was changed.
+    ''' </summary>
+    Private Sub tstxtLogPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        msLogFolderOnFocus = tstxtLogPath.Text
+    End Sub
+
+    Private Sub EventLoggingToolStripMenuItem_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EventLoggingToolStripMenuItem.DropDownClosed
+        If msLogFolderOnFocus IsNot Nothing AndAlso tstxtLogPath.Text <> msLogFolderOnFocus Then LogPathValidate(True)
+        msLogFolderOnFocus = Nothing
+    End Sub
+
+    Private Sub tstxtLogPath_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If FolderBrowserDialog.ShowDialog(Me) = DialogResult.OK Then
+            tstxtLogPath.Text = FolderBrowserDialog.SelectedPath
+            LogPathValidate(True)
+        End If
+    End Sub
+
+    Private Sub mnuLogging_DisplayLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogging_DisplayLog.Click
+        frmLogging.ShowMe()
+    End Sub
+
+    Private Sub mnuLogging_OpenLogFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogging_OpenLogFolder.Click
+        If IO.Directory.Exists(oSettings.LogFilePath) Then
+            OpenFolder(oSettings.LogFilePath)
+        Else
+            MsgBox("A file event log folder has not been entered yet.", MsgBoxStyle.Information, "Invalid Log File Folder")
+        End If
+    End Sub
+
+    Private Sub mnuLogging_OpenLogFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogging_OpenLogFile.Click
+        If IO.File.Exists(frmLogging.LogFilePathAndName) Then
+            OpenFile(Me.Handle.ToInt32, frmLogging.LogFilePathAndName)
+        Else
+            MsgBox("An event log file has not been created yet.", MsgBoxStyle.Information, "Event Log File Does Not Exist")
+        End If
+    End Sub
+
 #End Region
 
 End Class

@@ -114,6 +114,10 @@ Partial Public Class frmCheck5
 
     Public Sub New()
         InitializeComponent()
+        ' The log folder box takes its clicks from the text box it hosts, which raises them under
+        ' Mono as well; Mono's ToolStripTextBox does not pass them on.
+        AddHandler tstxtLogPath.TextBox.Click, AddressOf tstxtLogPath_Click
+        AddHandler tstxtLogPath.TextBox.DoubleClick, AddressOf tstxtLogPath_DoubleClick
     End Sub
 
     'Form overrides dispose to clean up the component list.

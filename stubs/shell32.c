@@ -1,7 +1,7 @@
 /* Stand-in for the Windows shell32.dll function ShellExecuteA, used by Check5 under Mono on Linux.
  * Web addresses and existing files/folders are handed, detached, to the desktop opener
  * (xdg-open, or the command named by CHECK5_OPENER). Returns 42 on success, 2 when the file
- * does not exist, 0 when the opener cannot be started. */
+ * does not exist, 0 when the opener cannot be started. Backslashes in a path are separators. */
 #include <spawn.h>
 #include <stdio.h>
 #include <stdlib.h>
@@ -32,6 +32,8 @@ int ShellExecuteA(int hwnd, const char *op, const char *file, const char *params
     else {
         if (file[0] != '/' && is_dir(dir)) snprintf(path, sizeof path, "%s/%s", dir, file);
         else snprintf(path, sizeof path, "%s", file);
+        /* Windows paths: a backslash is a separator, as MONO_IOMAP treats it in managed code. */
+        for (char *c = path; *c; c++) if (*c == '\\') *c = '/';
         if (stat(path, &st) != 0) return 2;
     }
     const char *opener = getenv("CHECK5_OPENER");
