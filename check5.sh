@@ -13,6 +13,7 @@ install_missing() {
   command -v xvfb-run >/dev/null || need+=(xvfb xauth)
   command -v xdg-open >/dev/null || need+=(xdg-utils)
   command -v gcc >/dev/null || need+=(gcc)
+  [ -f /usr/share/fonts/truetype/liberation/LiberationSans-Regular.ttf ] || need+=(fonts-liberation)
   if [ ${#need[@]} -gt 0 ]; then
     apt-get update -q
     DEBIAN_FRONTEND=noninteractive apt-get install -y -q "${need[@]}"
@@ -34,6 +35,7 @@ build() {
 stub_env() {
   export LD_LIBRARY_PATH="$root/stubs/lib${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
   export MONO_IOMAP=all
+  export FONTCONFIG_FILE="$root/stubs/fonts.conf"
 }
 
 case "${1:-}" in

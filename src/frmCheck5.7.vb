@@ -113,6 +113,9 @@ Partial Public Class frmCheck5
         Dim sAttribs As String
         Dim enAttrib As IO.FileAttributes
 
+        ' A FileInfo keeps the attributes it read first; frmFileAttribs passes one whose file it has
+        ' changed since.
+        oFileInfo.Refresh()
         If (oFileInfo.Attributes And IO.FileAttributes.ReadOnly) = IO.FileAttributes.ReadOnly Then
             sAttribs = csFileIsReadOnly
         Else
@@ -277,6 +280,39 @@ Partial Public Class frmCheck5
             & "Accessed: " & oFileInfo.LastAccessTime.ToString & vbNewLine _
             & "Attributes: " & GetFileAttribs(oFileInfo), MsgBoxStyle.Information, "Quick File Checksum")
     End Sub
+
+#End Region
+
+#Region "Maintenance Dialogs"
+
+    Private Sub mnuFileList_FileNameMaint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_FileNameMaint.Click, mnuFileListRtClick_FileNameMaint.Click
+        frmFilenameMaint.ImportFileList(SelectedGridFiles(), True)
+        frmFilenameMaint.Show()
+    End Sub
+
+    Private Sub mnuFile_QuickFileNames_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_QuickFileNames.Click
+        If OpenFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        frmFilenameMaint.ImportFileList(OpenFileDialog.FileNames, False)
+        frmFilenameMaint.Show()
+    End Sub
+
+    Private Sub mnuFileList_FileAttribMaint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileList_FileAttribMaint.Click, mnuFileListRtClick_FileAttribMaint.Click
+        frmFileAttribs.ImportFileList(SelectedGridFiles(), True)
+        frmFileAttribs.Show()
+    End Sub
+
+    Private Sub mnuFIle_QuickAttribs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFIle_QuickAttribs.Click
+        If OpenFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        frmFileAttribs.ImportFileList(OpenFileDialog.FileNames, False)
+        frmFileAttribs.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Path and name of every selected grid row.
+    ''' </summary>
+    Private Function SelectedGridFiles() As String()
+        Return lv5.SelectedItems.Cast(Of ListViewItem).Select(Function(itm) itm.SubItems(ciColPath).Text & itm.SubItems(ciColName).Text).ToArray
+    End Function
 
 #End Region
 

@@ -16,8 +16,17 @@ Module TestHost
     ''' </summary>
     Friend Sub ExitMainForm()
         Dim frm As frmCheck5 = Check5.My.MyProject.Forms.frmCheck5
+        DialogAnswerer.StopAll()
         frm.mnuFile_Exit.PerformClick()
         Pump(100)
+    End Sub
+
+    ''' <summary>
+    ''' Raises the button's Click as a mouse click does; PerformClick skips a button that Mono
+    ''' does not count as selectable.
+    ''' </summary>
+    Friend Sub ClickButton(ByVal btn As Button)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, New Object() {EventArgs.Empty})
     End Sub
 
     Friend Sub Pump(ByVal iMilliseconds As Integer)
@@ -74,10 +83,27 @@ Module TestHost
         Private ReadOnly msInput As String
         Friend Texts As New List(Of String)
 
+        Private Shared ReadOnly mlstRunning As New List(Of DialogAnswerer)
+
         Friend Sub New(ByVal sButton As String, Optional ByVal sInput As String = Nothing)
             msButton = sButton
             msInput = sInput
+            Start()
+        End Sub
+
+        Private Sub Start()
+            mlstRunning.Add(Me)
             oTimer.Start()
+        End Sub
+
+        ''' <summary>
+        ''' Stops the answerers whose box never came, so that they answer no later test's box.
+        ''' </summary>
+        Friend Shared Sub StopAll()
+            For Each oAnswer In mlstRunning
+                oAnswer.oTimer.Stop()
+            Next
+            mlstRunning.Clear()
         End Sub
 
         Friend ReadOnly Property Answered As Boolean
@@ -89,7 +115,7 @@ Module TestHost
         Private Sub oTimer_Tick(sender As Object, e As EventArgs) Handles oTimer.Tick
             Dim frm As Form = Nothing
             For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
-                If frmOpen.Modal Then frm = frmOpen
+                If frmOpen.Modal AndAlso frmOpen.Visible Then frm = frmOpen
             Next
             If frm Is Nothing Then Exit Sub
             oTimer.Stop()
