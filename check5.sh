@@ -3,6 +3,9 @@
 #   ./check5.sh build   install what is missing (apt-get), build the program, its tests and stubs/
 #   ./check5.sh test    build, then run the tests under Xvfb with a scratch HOME
 #   ./check5.sh start   build if needed, then start Check5 (under xvfb-run when there is no display)
+#   ./check5.sh update-server FOLDER [PORT]
+#                       serve FOLDER as the update web server (stubs/UpdateServer), by default on the
+#                       port that start's http_proxy names
 set -euo pipefail
 root=$(cd "$(dirname "$0")" && pwd)
 exe="$root/src/bin/Debug/net48/Check5.exe"
@@ -36,6 +39,7 @@ stub_env() {
   export LD_LIBRARY_PATH="$root/stubs/lib${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
   export MONO_IOMAP=all
   export FONTCONFIG_FILE="$root/stubs/fonts.conf"
+  export http_proxy="${CHECK5_UPDATE_PROXY:-http://127.0.0.1:8089}"
 }
 
 case "${1:-}" in
@@ -53,5 +57,8 @@ case "${1:-}" in
     stub_env
     if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi
     ;;
-  *) echo "usage: $0 build|test|start" >&2; exit 2 ;;
+  update-server)
+    exec mono "$root/stubs/UpdateServer/bin/Debug/net48/UpdateServer.exe" "${2:?folder}" "${3:-8089}"
+    ;;
+  *) echo "usage: $0 build|test|start|update-server FOLDER [PORT]" >&2; exit 2 ;;
 esac

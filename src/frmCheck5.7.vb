@@ -316,6 +316,23 @@ Partial Public Class frmCheck5
 
 #End Region
 
+#Region "Help"
+
+    Private Sub mnuHelp_ReleaseNotes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp_ReleaseNotes.Click
+        LaunchWebBrowser(Me.Handle.ToInt32, csWebPageBase & csReleaseNotesSuffix, AppWinStyle.NormalFocus)
+    End Sub
+
+    Private Sub mnuHelp_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp_About.Click
+        With My.Application.Info
+            MsgBox(.ProductName & vbNewLine _
+                & "Version " & .Version.Major & "." & .Version.Minor & "." & .Version.Build & vbNewLine & vbNewLine _
+                & .CompanyName & vbNewLine _
+                & .Copyright, MsgBoxStyle.Information, "About " & .ProductName)
+        End With
+    End Sub
+
+#End Region
+
 #Region "Folder Monitor"
 
     ''' <summary>

@@ -130,7 +130,10 @@ Module TestHost
             For Each ctl As Control In AllControls(frm)
                 If TypeOf ctl Is Button AndAlso ctl.Text.Replace("&", "") = msButton Then CType(ctl, Button).PerformClick() : Exit Sub
             Next
-            Assert.Fail("No '" & msButton & "' button on: " & String.Join(" | ", Texts))
+            ' Without the expected button the box is closed, so the test fails on what it read
+            ' instead of waiting.
+            Texts.Add("(no '" & msButton & "' button)")
+            frm.Close()
         End Sub
 
         Private Shared Function AllControls(ByVal ctlParent As Control) As List(Of Control)
