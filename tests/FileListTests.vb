@@ -1,20 +1,6 @@
 <TestFixture>
 Public Class FileListTests
-
-    Private frm As frmCheck5
-    Private msFolder As String
-
-    <SetUp>
-    Public Sub LoadForm()
-        frm = LoadMainForm()
-        msFolder = NewTempFolder()
-    End Sub
-
-    <TearDown>
-    Public Sub CloseForm()
-        ExitMainForm()
-        IO.Directory.Delete(msFolder, True)
-    End Sub
+    Inherits MainFormTest
 
     Private Function AddFiles(ParamArray sTexts() As String) As String()
         Dim sFiles As New List(Of String)

@@ -1,20 +1,10 @@
 <TestFixture>
 Public Class FolderMonitorTests
-
-    Private frm As frmCheck5
-    Private msFolder As String
-
-    <SetUp>
-    Public Sub LoadForm()
-        frm = LoadMainForm()
-        msFolder = NewTempFolder()
-    End Sub
+    Inherits MainFormTest
 
     <TearDown>
-    Public Sub CloseForm()
+    Public Sub ResetFloatOption()
         frm.tsmiMoveLastModFileToTopOfListToolStripMenuItem.Checked = False
-        ExitMainForm()
-        If IO.Directory.Exists(msFolder) Then IO.Directory.Delete(msFolder, True)
     End Sub
 
     Private Function Row(ByVal sName As String) As ListViewItem

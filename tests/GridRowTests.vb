@@ -1,23 +1,6 @@
 <TestFixture>
 Public Class GridRowTests
-
-    Private frm As frmCheck5
-    Private msFolder As String
-
-    <SetUp>
-    Public Sub LoadForm()
-        frm = LoadMainForm()
-        msFolder = NewTempFolder()
-    End Sub
-
-    <TearDown>
-    Public Sub CloseForm()
-        ExitMainForm()
-        For Each sFile In IO.Directory.GetFiles(msFolder)
-            IO.File.SetAttributes(sFile, IO.FileAttributes.Normal)
-        Next
-        IO.Directory.Delete(msFolder, True)
-    End Sub
+    Inherits MainFormTest
 
     <Test>
     Public Sub RowHoldsChecksumSizeDatesAndAttributes()

@@ -1,28 +1,24 @@
 <TestFixture>
 Public Class LoggingTests
+    Inherits MainFormTest
 
-    Private frm As frmCheck5
-    Private msLogFolder, msWatched As String
+    Private msWatched As String
 
     <SetUp>
-    Public Sub LoadForm()
-        frm = LoadMainForm()
-        msLogFolder = NewTempFolder()
+    Public Sub MakeWatchedFolder()
         msWatched = NewTempFolder()
     End Sub
 
     <TearDown>
-    Public Sub CloseForm()
+    Public Sub ResetLogging()
         If Not frm.mnuLogging.Checked Then frm.mnuLogging.PerformClick()
         Check5.My.MyProject.Forms.frmLogging.Close()
-        ExitMainForm()
-        IO.Directory.Delete(msLogFolder, True)
         IO.Directory.Delete(msWatched, True)
     End Sub
 
     Private ReadOnly Property LogFile As String
         Get
-            Return IO.Path.Combine(msLogFolder, "Check5FileEventLog.txt")
+            Return IO.Path.Combine(msFolder, "Check5FileEventLog.txt")
         End Get
     End Property
 
@@ -42,14 +38,14 @@ Public Class LoggingTests
 
     <Test>
     Public Sub TypedFolderBecomesTheLogFolderOnlyWhenItExists()
-        TypeLogFolder(msLogFolder)
-        Assert.That(oSettings.LogFilePath, [Is].EqualTo(msLogFolder))
+        TypeLogFolder(msFolder)
+        Assert.That(oSettings.LogFilePath, [Is].EqualTo(msFolder))
 
         Dim oAnswer As New DialogAnswerer("OK")
-        TypeLogFolder(IO.Path.Combine(msLogFolder, "missing"))
+        TypeLogFolder(IO.Path.Combine(msFolder, "missing"))
         StringAssert.Contains("does not exist", oAnswer.AllText)
-        Assert.That(oSettings.LogFilePath, [Is].EqualTo(msLogFolder))
-        Assert.That(frm.tstxtLogPath.Text, [Is].EqualTo(msLogFolder))
+        Assert.That(oSettings.LogFilePath, [Is].EqualTo(msFolder))
+        Assert.That(frm.tstxtLogPath.Text, [Is].EqualTo(msFolder))
     End Sub
 
     <Test>
@@ -67,7 +63,7 @@ Public Class LoggingTests
 
     <Test>
     Public Sub WatcherEventsAreWrittenToTheLogFileAndWindow()
-        TypeLogFolder(msLogFolder)
+        TypeLogFolder(msFolder)
         Dim sFile As String = WriteFile(msWatched, "w.txt", "a")
         frm.AddMonitoredFolder(msWatched)
         Pump(1500)
@@ -89,7 +85,7 @@ Public Class LoggingTests
 
     <Test>
     Public Sub AnEventTypeSwitchedOffIsNotLoggedAndTheMasterSwitchSetsAll()
-        TypeLogFolder(msLogFolder)
+        TypeLogFolder(msFolder)
         frm.mnuLogEvent_Created.PerformClick()
         Assert.That(oSettings.LogEventCreate, [Is].False)
         frm.AddMonitoredFolder(msWatched)
@@ -108,7 +104,7 @@ Public Class LoggingTests
 
     <Test>
     Public Sub ClearLogEmptiesTheFileAndTheWindowAfterAsking()
-        TypeLogFolder(msLogFolder)
+        TypeLogFolder(msFolder)
         IO.File.WriteAllText(LogFile, "old entry")
         frm.mnuLogging_DisplayLog.PerformClick()
         Dim frmLog As frmLogging = Check5.My.MyProject.Forms.frmLogging
@@ -123,7 +119,7 @@ Public Class LoggingTests
     <Test>
     Public Sub OpenLogFolderAndFileGoToTheOpenerOrSayWhatIsMissing()
         Dim sRecord As String = RecordOpener()
-        TypeLogFolder(msLogFolder)
+        TypeLogFolder(msFolder)
         Dim oNoFile As New DialogAnswerer("OK")
         frm.mnuLogging_OpenLogFile.PerformClick()
         StringAssert.Contains("has not been created yet", oNoFile.AllText)
@@ -132,7 +128,7 @@ Public Class LoggingTests
         frm.mnuLogging_OpenLogFolder.PerformClick()
         frm.mnuLogging_OpenLogFile.PerformClick()
         WaitFor(Function() IO.File.Exists(sRecord) AndAlso IO.File.ReadAllLines(sRecord).Length = 2, 10)
-        Assert.That(IO.File.ReadAllLines(sRecord), [Is].EqualTo({msLogFolder, LogFile}))
+        Assert.That(IO.File.ReadAllLines(sRecord), [Is].EqualTo({msFolder, LogFile}))
     End Sub
 
 End Class

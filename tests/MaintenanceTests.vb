@@ -1,24 +1,11 @@
 <TestFixture>
 Public Class MaintenanceTests
-
-    Private frm As frmCheck5
-    Private msFolder As String
-
-    <SetUp>
-    Public Sub LoadForm()
-        frm = LoadMainForm()
-        msFolder = NewTempFolder()
-    End Sub
+    Inherits MainFormTest
 
     <TearDown>
-    Public Sub CloseForm()
+    Public Sub HideDialogs()
         Check5.My.MyProject.Forms.frmFilenameMaint.Hide()
         Check5.My.MyProject.Forms.frmFileAttribs.Hide()
-        ExitMainForm()
-        For Each sFile In IO.Directory.GetFiles(msFolder)
-            IO.File.SetAttributes(sFile, IO.FileAttributes.Normal)
-        Next
-        IO.Directory.Delete(msFolder, True)
     End Sub
 
     Private Function AddToGrid(ParamArray sNames() As String) As String()

@@ -28,6 +28,16 @@ Public Class StartTests
     End Sub
 
     <Test>
+    Public Sub SplashScreenShowsVersionCompanyAndCopyright()
+        Using frmSplash As New frmSplashScreen
+            frmSplash.Show()
+            Assert.That(frmSplash.Version.Text, [Is].EqualTo("Version " & GetType(frmCheck5).Assembly.GetName.Version.ToString(3)))
+            Assert.That(frmSplash.Company.Text, [Is].EqualTo("Lorsaren"))
+            StringAssert.Contains("Lorsaren", frmSplash.Copyright.Text)
+        End Using
+    End Sub
+
+    <Test>
     Public Sub UpgradeMessageWhenTheLastRunVersionIsLower()
         Dim oReg As New clsRegistry("Lorsaren", "Check5")
         oReg.SaveUserSetting("LastProgramRunVersion", "1.0.0")

@@ -153,3 +153,26 @@ Module TestHost
     End Class
 
 End Module
+
+''' <summary>
+''' Each test loads the main form as the program does and gets a scratch folder; both go after it.
+''' </summary>
+Public MustInherit Class MainFormTest
+    Protected frm As frmCheck5
+    Protected msFolder As String
+
+    <SetUp>
+    Public Sub LoadForm()
+        frm = LoadMainForm()
+        msFolder = NewTempFolder()
+    End Sub
+
+    <TearDown>
+    Public Sub CloseForm()
+        ExitMainForm()
+        For Each sFile In IO.Directory.GetFiles(msFolder, "*", IO.SearchOption.AllDirectories)
+            IO.File.SetAttributes(sFile, IO.FileAttributes.Normal)
+        Next
+        IO.Directory.Delete(msFolder, True)
+    End Sub
+End Class
