@@ -50,7 +50,13 @@ case "${1:-}" in
     runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/nunit.consolerunner/*/tools | tail -n 1)
     export HOME=$(mktemp -d)
     cd "$root/tests/bin/Debug/net48"
-    timeout 1800 xvfb-run -a mono "$runner/nunit3-console.exe" Check5.Tests.dll --inprocess --workers=0 --noresult
+    log=$(mktemp)
+    set +e
+    timeout 1800 xvfb-run -a mono "$runner/nunit3-console.exe" Check5.Tests.dll --inprocess --workers=0 --noresult 2>&1 | tee "$log"
+    rc=${PIPESTATUS[0]}
+    set -e
+    sed -n 's/.*Test Count: [0-9]*, Passed: \([0-9]*\), Failed: \([0-9]*\).*/\1 passed, \2 failed/p' "$log"
+    exit "$rc"
     ;;
   start)
     [ -f "$exe" ] || build
