@@ -374,7 +374,7 @@ Partial Public Class frmCheck5
     End Sub
 
     Private Sub lvMonitor_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvMonitor.SelectedIndexChanged
-
+        ConfigureFolderMonitorMenu()
     End Sub
 
     Private Sub lvMonitor_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvMonitor.MouseUp
@@ -385,7 +385,7 @@ Partial Public Class frmCheck5
     End Sub
 
     Private Sub lv5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lv5.SelectedIndexChanged
-
+        ConfigureFileListGridMenu()
     End Sub
 
     Private Sub lv5_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lv5.MouseUp

@@ -28,13 +28,15 @@ Partial Public Class frmCheck5
 
         If Not IO.File.Exists(sFilePathAndName) Then Return Nothing
 
-        liItem = lv5.Items.Add(csIconSpacePad & sIconKey, sIconKey)
+        ' The row goes into the grid with all its cells filled: a sorted grid compares it at once.
+        liItem = New ListViewItem(csIconSpacePad & sIconKey, sIconKey)
         For iCol = 1 To lv5.Columns.Count - 1
             liItem.SubItems.Add("")
         Next
         liItem.SubItems(ciColPath).Text = FilePathFromPathAndName(sFilePathAndName, True)
         liItem.SubItems(ciColName).Text = FileNameFromPathAndName(sFilePathAndName)
         CalculateLineData(liItem)
+        lv5.Items.Add(liItem)
 
         If bUpdateGridCount Then SS_Grid.Text = csStat_Grid & lv5.Items.Count.ToString
         Return liItem

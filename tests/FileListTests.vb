@@ -64,6 +64,18 @@ Public Class FileListTests
     End Sub
 
     <Test>
+    Public Sub ShortcutsFollowASelectionMadeWithoutOpeningAMenu()
+        AddFiles("a")
+        frm.AddMonitoredFolder(msFolder)
+        frm.lv5.Items(0).Selected = True
+        Assert.That(frm.mnuFileList_Recalculate.Enabled, [Is].True)
+        frm.lv5.Items(0).Selected = False
+        Assert.That(frm.mnuFileList_Remove.Enabled, [Is].False)
+        frm.lvMonitor.Items(0).Selected = True
+        Assert.That(frm.mnuFolderMon_RemoveFolder.Enabled, [Is].True)
+    End Sub
+
+    <Test>
     Public Sub RecalculateRefreshesTheSelectedRowsOnly()
         Dim sFiles() As String = AddFiles("a", "b")
         IO.File.WriteAllText(sFiles(0), "abc")
@@ -115,19 +127,13 @@ Public Class FileListTests
     End Sub
 
     <Test>
-    Public Sub CopyChecksumsAndLinesOrAskForASelection()
+    Public Sub CopyChecksumsAndLinesOfTheSelectedRows()
         AddFiles("abc", "a")
         SelectRows(0)
         frm.mnuFileList_CopyChecksum.PerformClick()
         Assert.That(Clipboard.GetText, [Is].EqualTo("900150983CD24FB0D6963F7D28E17F72"))
         frm.mnuFileList_CopyLineData.PerformClick()
         Assert.That(Clipboard.GetText, [Does].StartWith(vbTab & msFolder).And.Contains(vbTab & "f0.txt" & vbTab & "900150983CD24FB0D6963F7D28E17F72" & vbTab & "3" & vbTab))
-
-        ' The shortcut keeps the state of the last menu shown while the selection is cleared.
-        frm.lv5.SelectedItems(0).Selected = False
-        Dim oAnswer As New DialogAnswerer("OK")
-        frm.mnuFileList_CopyChecksum.PerformClick()
-        StringAssert.Contains("You must select one or more rows", oAnswer.AllText)
     End Sub
 
     <Test>
@@ -144,6 +150,20 @@ Public Class FileListTests
         Assert.That(Column(4), [Is].EqualTo({"9", "10", "100"}))
         miClick.Invoke(frm.lv5, New Object() {New ColumnClickEventArgs(6)})
         Assert.That(Column(2), [Is].EqualTo({"f0.txt", "f1.txt", "f2.txt"}))
+    End Sub
+
+    <Test>
+    Public Sub FilesAddedAfterASortBySizeOrDateGetOneFullRowEach()
+        Dim miClick = GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim oError As New DialogAnswerer("OK")
+        miClick.Invoke(frm.lv5, New Object() {New ColumnClickEventArgs(4)})
+        AddFiles("aaa", "b")
+        miClick.Invoke(frm.lv5, New Object() {New ColumnClickEventArgs(6)})
+        frm.AddFileToGrid(WriteFile(msFolder, "c.txt", "cc"), True, frmCheck5.csIcon_File)
+
+        Assert.That(oError.Answered, [Is].False, oError.AllText)
+        Assert.That(Column(4), [Is].EquivalentTo({"3", "1", "2"}))
+        Assert.That(frm.SS_Grid.Text, [Is].EqualTo("Grid items: 3"))
     End Sub
 
     <Test>
