@@ -122,25 +122,25 @@ Class clsFileSystemWatch
         End Try
         Return bRetVal
     End Function
-    Private Sub oFSW_Created(sender As Object, e As System.IO.FileSystemEventArgs) Handles oFSW.Created
+    Private Sub oFSW_Created(sender As Object, e As System.IO.FileSystemEventArgs)
         ' Errors in subscribers are swallowed so they do not propagate back into the watcher's
         ' callback.
         On Error Resume Next
         RaiseEvent FileCreated(e.FullPath)
     End Sub
-    Private Sub oFSW_Changed(sender As Object, e As System.IO.FileSystemEventArgs) Handles oFSW.Changed
+    Private Sub oFSW_Changed(sender As Object, e As System.IO.FileSystemEventArgs)
         On Error Resume Next
         RaiseEvent FileChanged(e.FullPath)
     End Sub
-    Private Sub oFSW_Renamed(sender As Object, e As System.IO.RenamedEventArgs) Handles oFSW.Renamed
+    Private Sub oFSW_Renamed(sender As Object, e As System.IO.RenamedEventArgs)
         On Error Resume Next
         RaiseEvent FileRenamed(e.OldFullPath, e.FullPath)
     End Sub
-    Private Sub oFSW_Deleted(sender As Object, e As System.IO.FileSystemEventArgs) Handles oFSW.Deleted
+    Private Sub oFSW_Deleted(sender As Object, e As System.IO.FileSystemEventArgs)
         On Error Resume Next
         RaiseEvent FileDeleted(e.FullPath)
     End Sub
-    Private Sub oFSW_Error(sender As Object, e As System.IO.ErrorEventArgs) Handles oFSW.Error
+    Private Sub oFSW_Error(sender As Object, e As System.IO.ErrorEventArgs)
         On Error Resume Next
         ' Only the message text is passed on, not the exception itself.
         RaiseEvent FileWatchError(e.GetException.Message)

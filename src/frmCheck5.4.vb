@@ -279,6 +279,7 @@ Partial Public Class frmCheck5
                             ' row is removed. Any other event gets its saved icon back.
                             If lFile.enEventType = FSWEventType.Delete Then
                                 liItem.Remove()
+                                SS_Grid.Text = csStat_Grid & lv5.Items.Count.ToString
                             Else
                                 liItem.ImageKey = lFile.sOldIconImageKey
                                 liItem.Text = csIconSpacePad & lFile.sOldIconImageKey

@@ -77,6 +77,36 @@ Public Class FolderMonitorTests
         Assert.That(Row("c.txt").Index, [Is].EqualTo(0))
         Assert.That(Row("c.txt").ImageKey, [Is].EqualTo("Event_New.png"))
         WaitFor(Function() Row("c.txt").ImageKey = frmCheck5.csIcon_MonitoredFile, 15)
+
+        ' Deleted rows float too, and leave when their time is up.
+        IO.File.Delete(IO.Path.Combine(msFolder, "a.txt"))
+        IO.File.Delete(IO.Path.Combine(msFolder, "b.txt"))
+        WaitFor(Function() frm.lv5.Items.Count = 1, 15)
+        Assert.That(frm.SS_Grid.Text, [Is].EqualTo("Grid items: 1"))
+    End Sub
+
+    <Test>
+    Public Sub EveryWatcherRaisesEachEventOnce()
+        Dim sOther As String = NewTempFolder()
+        Dim lstCreated As New List(Of String)
+        Dim oWatch As clsFileSystemWatch = CType(GetType(frmCheck5).GetProperty("oFSW", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), clsFileSystemWatch)
+        Dim hCreated As clsFileSystemWatch.FileCreatedEventHandler = Sub(sFile As String)
+                                                                         SyncLock lstCreated
+                                                                             lstCreated.Add(sFile)
+                                                                         End SyncLock
+                                                                     End Sub
+        AddHandler oWatch.FileCreated, hCreated
+        Try
+            frm.AddMonitoredFolder(msFolder)
+            frm.AddMonitoredFolder(sOther)
+            Dim sFiles() As String = {WriteFile(msFolder, "one.txt", "1"), WriteFile(sOther, "two.txt", "2")}
+            WaitFor(Function() Row("one.txt") IsNot Nothing AndAlso Row("two.txt") IsNot Nothing, 10)
+            Pump(1000)
+            Assert.That(lstCreated, [Is].EquivalentTo(sFiles))
+        Finally
+            RemoveHandler oWatch.FileCreated, hCreated
+            IO.Directory.Delete(sOther, True)
+        End Try
     End Sub
 
     <Test>
