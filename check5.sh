@@ -64,6 +64,7 @@ case "${1:-}" in
     if [ -n "${DISPLAY:-}" ]; then exec mono "$exe"; else exec xvfb-run -a mono "$exe"; fi
     ;;
   update-server)
+    [ -f "$root/stubs/UpdateServer/bin/Debug/net48/UpdateServer.exe" ] || build
     exec mono "$root/stubs/UpdateServer/bin/Debug/net48/UpdateServer.exe" "${2:?folder}" "${3:-8089}"
     ;;
   *) echo "usage: $0 build|test|start|update-server FOLDER [PORT]" >&2; exit 2 ;;

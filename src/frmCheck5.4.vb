@@ -133,12 +133,11 @@ Partial Public Class frmCheck5
     End Sub
 
     ''' <summary>
-    ''' Runs the closing steps directly with Nothing for sender and e. It saves settings but does
-    ''' not close the form itself.
+    ''' Closes the form, whose FormClosing saves the settings once, as File > Exit does.
     ''' </summary>
     Friend Sub TryFormClose()
         Try
-            Call frmCheck5_FormClosing(Nothing, Nothing)
+            Me.Close()
         Catch ex As Exception
         End Try
     End Sub

@@ -258,7 +258,7 @@ Partial Public Class frmCheck5
 				My.Application.Info.Version.Build, _
 				bUserCancel _
 			) Then
-				' The form is closed only when the call returns True and the user chose to cancel.
+				' The form is closed only when the call returns True and the user chose to download.
 				If bUserCancel Then
 					Call TryFormClose()
 				End If

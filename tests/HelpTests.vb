@@ -32,12 +32,19 @@ Public Class HelpTests
             WriteVersionFile(sSite, "99.0.0")
             StringAssert.Contains("Please visit http://www.Lorsaren.net/Check5.aspx to download", CheckForUpdates("OK").AllText)
 
+            ' "Yes" to the download closes the program, which saves the window where it is.
             WriteVersionFile(sSite, "99.0.0" & vbLf & "http://www.Lorsaren.net/Check5/Builds/Check5Setup.zip" & vbLf & "Faster checksums")
+            frm.Left = 70
+            frm.Top = 60
             Dim oOffer As DialogAnswerer = CheckForUpdates("Yes")
             StringAssert.Contains("The latest version is 99.0.0", oOffer.AllText)
             StringAssert.Contains("Faster checksums", oOffer.AllText)
             WaitFor(Function() IO.File.Exists(sRecord), 10)
             Assert.That(IO.File.ReadAllText(sRecord).Trim, [Is].EqualTo("http://www.Lorsaren.net/Check5/Builds/Check5Setup.zip"))
+            WaitFor(Function() frm.IsDisposed, 10)
+            frm = LoadMainForm()
+            Assert.That(frm.Left, [Is].EqualTo(70))
+            Assert.That(frm.Top, [Is].EqualTo(60))
         Finally
             oServer.Kill()
         End Try
