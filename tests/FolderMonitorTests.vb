@@ -54,8 +54,7 @@ Public Class FolderMonitorTests
         Dim sNew As String = IO.Path.Combine(msFolder, "new.txt")
         IO.File.Move(sOld, sNew)
 
-        ' Mono's watcher reports a rename as a delete and a create, so the watcher's rename event is
-        ' raised here as Windows raises it.
+        ' No folder is watched here, so the watcher's rename event is raised as the watcher raises it.
         Dim oWatch As Object = GetType(frmCheck5).GetProperty("oFSW", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm)
         oWatch.GetType.GetMethod("oFSW_Renamed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oWatch, _
             New Object() {Nothing, New IO.RenamedEventArgs(IO.WatcherChangeTypes.Renamed, msFolder, "new.txt", "old.txt")})
