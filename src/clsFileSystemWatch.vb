@@ -28,7 +28,7 @@ Class clsFileSystemWatch
                 With oFSW
                     .NotifyFilter = IO.NotifyFilters.FileName Or IO.NotifyFilters.DirectoryName Or
                                      IO.NotifyFilters.Attributes Or IO.NotifyFilters.Size Or
-                                     IO.NotifyFilters.LastWrite Or IO.NotifyFilters.LastAccess Or
+                                     IO.NotifyFilters.LastWrite Or
                                      IO.NotifyFilters.CreationTime Or IO.NotifyFilters.Security
                     .Path = sFolder
                     .Filter = sFilter

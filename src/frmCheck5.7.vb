@@ -84,9 +84,8 @@ Partial Public Class frmCheck5
     End Sub
 
     ''' <summary>
-    ''' Fills the row's checksum, size in bytes, dates and attributes from its file. Reading the
-    ''' file can raise the watcher's change event; oFSW_FileChanged ignores it while
-    ''' mbRecalcInProg is set.
+    ''' Fills the row's checksum, size in bytes, dates and attributes from its file.
+    ''' oFSW_FileChanged ignores the watcher's change events while mbRecalcInProg is set.
     ''' </summary>
     Private Sub CalculateLineData(ByVal liItem As ListViewItem)
         Dim sFile As String = liItem.SubItems(ciColPath).Text & liItem.SubItems(ciColName).Text

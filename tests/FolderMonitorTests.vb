@@ -11,6 +11,10 @@ Public Class FolderMonitorTests
         Return frm.lv5.Items.Cast(Of ListViewItem).FirstOrDefault(Function(itm) itm.SubItems(2).Text = sName)
     End Function
 
+    Private Function Watcher() As clsFileSystemWatch
+        Return CType(GetType(frmCheck5).GetProperty("oFSW", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), clsFileSystemWatch)
+    End Function
+
     Private Sub SelectFolders(ParamArray sFolders() As String)
         For Each liFolder As ListViewItem In frm.lvMonitor.Items
             liFolder.Selected = sFolders.Contains(liFolder.Text)
@@ -45,6 +49,25 @@ Public Class FolderMonitorTests
         IO.File.Delete(sFile)
         WaitFor(Function() Row("f.txt") Is Nothing, 10)
         Assert.That(frm.SS_Grid.Text, [Is].EqualTo("Grid items: 0"))
+    End Sub
+
+    <Test>
+    Public Sub ReadingAMonitoredFileRaisesNoChangeEvent()
+        Dim iChanged As Integer = 0
+        Dim hChanged As clsFileSystemWatch.FileChangedEventHandler = Sub(sFile As String) Threading.Interlocked.Increment(iChanged)
+        WriteFile(msFolder, "read.txt", "r")
+        frm.AddMonitoredFolder(msFolder)
+        Pump(1500)
+        AddHandler Watcher().FileChanged, hChanged
+        Try
+            ' The program's own checksum read of the row.
+            Row("read.txt").Selected = True
+            frm.mnuFileList_Recalculate.PerformClick()
+            Pump(2500)
+            Assert.That(iChanged, [Is].EqualTo(0))
+        Finally
+            RemoveHandler Watcher().FileChanged, hChanged
+        End Try
     End Sub
 
     <Test>
@@ -88,7 +111,7 @@ Public Class FolderMonitorTests
     Public Sub EveryWatcherRaisesEachEventOnce()
         Dim sOther As String = NewTempFolder()
         Dim lstCreated As New List(Of String)
-        Dim oWatch As clsFileSystemWatch = CType(GetType(frmCheck5).GetProperty("oFSW", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), clsFileSystemWatch)
+        Dim oWatch As clsFileSystemWatch = Watcher()
         Dim hCreated As clsFileSystemWatch.FileCreatedEventHandler = Sub(sFile As String)
                                                                          SyncLock lstCreated
                                                                              lstCreated.Add(sFile)
