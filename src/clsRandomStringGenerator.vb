@@ -35,6 +35,11 @@ Public Class clsRandomStringGenerator
         End Set
     End Property
 
+    Shared Sub New()
+        ' Seed the random numbers once: reseeding from the clock within one tick repeats draws.
+        Randomize()
+    End Sub
+
     Public Sub New(ByVal iStringLength As Integer, Optional ByVal sKeyLetters As String = "abcdefghijklmnopqrstuvwxyz", Optional ByVal sKeyNumbers As String = "0123456789")
         KeyLetters = sKeyLetters
         KeyNumbers = sKeyNumbers
@@ -53,8 +58,6 @@ Public Class clsRandomStringGenerator
         LettersArray = Key_Letters.ToCharArray
         NumbersArray = Key_Numbers.ToCharArray
         For Count = 1 To Key_Chars
-            ' Seed the random numbers
-            Randomize()
             RndNum = Rnd()
             Index = -1 '<<<<everything starts from 0
             ' An even CInt(RndNum * 111) picks a letter, an odd one picks a digit.

@@ -43,8 +43,8 @@ Public Class frmFileAttribs
     End Sub
 
     ''' <summary>
-    ''' btnCancel and btnSaveFileAttribs also call this directly with Nothing for sender and e, so
-    ''' neither argument may be used here.
+    ''' btnCancel and btnSaveFileAttribs also call this directly with Nothing for sender and e. They
+    ''' clear mbDataChanged first, so only a real close reaches the prompt, whose No cancels it.
     ''' </summary>
     Private Sub frmFileAttribs_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
@@ -55,6 +55,8 @@ Public Class frmFileAttribs
                           "Are you sure you want to exit this window?", _
                           MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Cancel Changes?") = MsgBoxResult.Yes Then
                     mbDataChanged = False
+                Else
+                    e.Cancel = True
                 End If
             Else
                 Me.Hide()
@@ -553,6 +555,7 @@ Public Class frmFileAttribs
             Next
 
             If liErrTotal = 0 Then mbDataChanged = False
+            If liErrTotal > 0 Then MsgBox(liErrTotal.ToString & " file(s) could not be changed.", MsgBoxStyle.Exclamation, "Error Saving File Attributes")
 
         Catch ex As Exception
             MsgBox("An error occurred while saving your file names:" & vbCrLf & _

@@ -43,15 +43,18 @@ Public Class frmFilenameMaint
     End Sub
 
     ''' <summary>
-    ''' Also called directly with Nothing arguments from btnCancel and btnRenameFiles, so sender and
-    ''' e must not be used here.
+    ''' Also called directly with Nothing arguments from btnCancel and btnRenameFiles. They clear
+    ''' mbDataChanged first, so only a real close reaches the prompt, whose No cancels it.
     ''' </summary>
     Private Sub frmFilenameMaint_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             oSettings.RegStoreFormDimensions(Me)
             If mbDataChanged Then 'check it they really want to quit all that good work
                 If MsgBox("You have altered the Final File Name List without committing your changes." & vbCrLf & "Are you sure you want to exit without saving your changes?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, _
-                        "Cancel Changes?") <> MsgBoxResult.Yes Then Exit Sub
+                        "Cancel Changes?") <> MsgBoxResult.Yes Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 mbDataChanged = False
             Else
                 ' btnCancel and the No answer in btnRenameFiles clear mbDataChanged before calling
@@ -326,8 +329,8 @@ NextFinalFile:
         Try
             ' Same rule as preview undo, but reads the final revert columns 2 and 3.
             For Each lvi As ListViewItem In lvHidden.Items
-                lvFinal.Items.Item(lvi.Index).ImageKey = lvi.SubItems(0).Text.Trim
-                lvFinal.Items.Item(lvi.Index).SubItems(0).Text = lvi.SubItems(0).Text
+                lvFinal.Items.Item(lvi.Index).ImageKey = lvi.SubItems(2).Text.Trim
+                lvFinal.Items.Item(lvi.Index).SubItems(0).Text = lvi.SubItems(2).Text
                 lvFinal.Items.Item(lvi.Index).SubItems(2).Text = lvi.SubItems(3).Text
             Next
         Catch ex As Exception
@@ -516,7 +519,7 @@ NextFinalFile:
                 ' gives different names from the preview.
                 cRandomLetterGenerator = New clsRandomStringGenerator(iFilenamesLengthLessExtension, "abcdefghijklmnopqrstuvwxyz", "0123456789")
                 sNewFileName = ""
-                Do While sNewFileName = "" And Not FileNameIsInList(lvFiles, sNewFileName)
+                Do While sNewFileName = "" Or FileNameIsInList(lvFiles, sNewFileName)
                     sNewFileName = cRandomLetterGenerator.Generate & sExtension
                 Loop
                 liEachItem.SubItems(2).Text = sNewFileName

@@ -71,7 +71,7 @@ Public Class MaintenanceTests
     Public Sub CancelWithUnrenamedChangesAsksFirst()
         Dim sFiles() As String = AddToGrid("x.txt")
         Dim frmNames As frmFilenameMaint = Check5.My.MyProject.Forms.frmFilenameMaint
-        frmNames.ImportFileList(sFiles, True)
+        frm.mnuFileList_FileNameMaint.PerformClick()
                 frmNames.txtCharsToUse.Text = "y"
         frmNames.numCharsN.Value = 1
         frmNames.rbCharsFirst.Checked = True
@@ -82,6 +82,46 @@ Public Class MaintenanceTests
         ClickButton(frmNames.btnCancel)
         StringAssert.Contains("without saving your changes", oNo.AllText)
         Assert.That(DiskNames, [Is].EqualTo({"x.txt"}))
+
+        Dim oNoClose As New DialogAnswerer("No")
+        frmNames.Close()
+        StringAssert.Contains("without saving your changes", oNoClose.AllText)
+        Assert.That(frmNames.IsDisposed, [Is].False)
+        Assert.That(frmNames.lvFinal.Items(0).SubItems(2).Text, [Is].EqualTo("y.txt"))
+        Dim oDiscard As New DialogAnswerer("Yes")
+        ClickButton(frmNames.btnCancel)
+    End Sub
+
+    <Test>
+    Public Sub RandomNamesMadeInQuickSuccessionAllDiffer()
+        Dim sNames As New HashSet(Of String)
+        For i As Integer = 1 To 1000
+            sNames.Add(New clsRandomStringGenerator(10).Generate)
+        Next
+        Assert.That(sNames.Count, [Is].EqualTo(1000))
+    End Sub
+
+    <Test>
+    Public Sub RandomNameThatIsAlreadyInTheListIsDrawnAgain()
+        ' Restarting the random sequence with a fixed seed makes the first name drawn for a.txt the
+        ' name of the second file.
+        Dim oGenerator As New clsRandomStringGenerator(6)
+        Rnd(-1)
+        Randomize(7)
+        Dim sTaken As String = oGenerator.Generate & ".txt"
+        Dim sFiles() As String = AddToGrid("a.txt", sTaken)
+        Dim frmNames As frmFilenameMaint = Check5.My.MyProject.Forms.frmFilenameMaint
+        frmNames.ImportFileList(sFiles, False)
+        frmNames.numRandomLength.Value = 10
+        Rnd(-1)
+        Randomize(7)
+        ClickButton(frmNames.btnRandApply)
+        Dim sNewNames() As String = frmNames.lvFinal.Items.Cast(Of ListViewItem).Select(Function(itm) itm.SubItems(2).Text).ToArray
+        Assert.That(sNewNames(0), [Is].Not.EqualTo(sTaken))
+
+        Dim oYes As New DialogAnswerer("Yes")
+        ClickButton(frmNames.btnRenameFiles)
+        Assert.That(DiskNames, [Is].EqualTo(sNewNames.OrderBy(Function(s) s).ToArray))
     End Sub
 
     <Test>
@@ -117,6 +157,27 @@ Public Class MaintenanceTests
         ClickButton(frmAttribs.btnSaveFileAttribs)
         Assert.That(IO.File.GetAttributes(sFiles(0)).HasFlag(IO.FileAttributes.ReadOnly), [Is].True)
         Assert.That(frm.lv5.Items(0).SubItems(8).Text, [Is].EqualTo("Read/Write"))
+    End Sub
+
+    <Test>
+    Public Sub AttributesThatCannotBeSetAreReportedAndCloseAnsweredNoKeepsTheEdits()
+        ' Linux refuses any mode change of a /proc/sys file, even to root.
+        Dim frmAttribs As frmFileAttribs = Check5.My.MyProject.Forms.frmFileAttribs
+        frmAttribs.ImportFileList({"/proc/sys/kernel/domainname"}, False)
+        frmAttribs.Show()
+        frmAttribs.chkReadOnly.Checked = True
+        Dim oYes As New DialogAnswerer("Yes")
+        Dim oReport As New DialogAnswerer("OK")
+        ClickButton(frmAttribs.btnSaveFileAttribs)
+        StringAssert.Contains("1 file(s) could not be changed", oReport.AllText)
+
+        Dim oNo As New DialogAnswerer("No")
+        frmAttribs.Close()
+        StringAssert.Contains("without saving your changes", oNo.AllText)
+        Assert.That(frmAttribs.IsDisposed, [Is].False)
+        Assert.That(frmAttribs.chkReadOnly.Checked, [Is].True)
+        Dim oDiscard As New DialogAnswerer("Yes")
+        ClickButton(frmAttribs.btnCancel)
     End Sub
 
 End Class
