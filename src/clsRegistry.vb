@@ -126,7 +126,7 @@ Class clsRegistry
         ' Called By:      get<yourcustomsetting> functions
         ' Side Effects:   None
         Dim frmGetSetting As Microsoft.Win32.RegistryKey
-        Dim objRegSetting As Microsoft.Win32.RegistryKey
+        Dim objRegSetting As Microsoft.Win32.RegistryKey = Nothing
 
         Dim Error_Desc As String = ""
 
@@ -144,17 +144,21 @@ Class clsRegistry
         End Select
         '
         Try
-            ' Opens the key read-only. If the key is absent, the method returns True with sKeyVal
+            ' Opens the key read-only. If the key is absent, the method returns False with sKeyVal
             ' left as "".
             objRegSetting = frmGetSetting.OpenSubKey(sKeyName)
             If Not objRegSetting Is Nothing Then
                 ' If the value name is absent, GetValue returns Nothing and ToString throws. The
-                ' catch then returns False, so False means the value is missing or unreadable.
+                ' catch then returns False, so False means the key or value is missing or unreadable.
                 sKeyVal = objRegSetting.GetValue(sSubKeyRef).ToString
+            Else
+                Return False
             End If
         Catch ex As Exception
             Error_Desc = ex.Message
             Return False
+        Finally
+            If Not objRegSetting Is Nothing Then objRegSetting.Close()
         End Try
 
         If Error_Desc = "" And sKeyVal = "" Then
@@ -184,7 +188,7 @@ Class clsRegistry
         'Prerequisites   setting procedure
 
         Dim objRegistry As Microsoft.Win32.RegistryKey
-        Dim objSubKey As Microsoft.Win32.RegistryKey
+        Dim objSubKey As Microsoft.Win32.RegistryKey = Nothing
         Dim Error_Desc As String = ""
 
         Select Case lKeyRoot
@@ -213,19 +217,20 @@ Class clsRegistry
             If objSubKey Is Nothing Then
                 ' CreateSubKey also creates any missing parent keys along the path, and the key is
                 ' then reopened for writing.
-                objRegistry.CreateSubKey(sKeyName)
+                objRegistry.CreateSubKey(sKeyName).Close()
                 objSubKey = objRegistry.OpenSubKey(sKeyName, True)
             End If
             If Not objSubKey Is Nothing Then
                 ' A String argument is stored as REG_SZ, so every setting, numbers and booleans
                 ' included, is kept as text.
                 objSubKey.SetValue(sSubKeyRef, sKeyVal)
-                objSubKey.Close()
                 Return True
             End If
 
         Catch ex As Exception
             Error_Desc = ex.Message
+        Finally
+            If Not objSubKey Is Nothing Then objSubKey.Close()
         End Try
 
         Return False

@@ -28,6 +28,12 @@ Public Class StartTests
     End Sub
 
     <Test>
+    Public Sub SettingsNeverSavedComeBackAsTheirDefaults()
+        Dim oSettings As New clsSettings("Lorsaren", "Check5_" & Guid.NewGuid.ToString("N"), "5.2.140", "<path to log file>")
+        Assert.That(oSettings.LogFilePath, [Is].EqualTo("<path to log file>"))
+    End Sub
+
+    <Test>
     Public Sub SplashScreenShowsVersionCompanyAndCopyright()
         Using frmSplash As New frmSplashScreen
             frmSplash.Show()
