@@ -340,10 +340,11 @@ exits:
 
 		Try
 			If IsWebAddress(sUrl) Then
-				Dim client As New System.Net.WebClient()
-				Dim sStuff As String
-				sStuff = client.DownloadString(sUrl)
-				sH = sStuff
+				Using client As New System.Net.WebClient()
+					Dim sStuff As String
+					sStuff = client.DownloadString(sUrl)
+					sH = sStuff
+				End Using
 			End If
 		Catch ex As Exception
 			' An unreadable file gives an empty string

@@ -9,8 +9,8 @@ Module modFileIOUtils
 	Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
 	
 	' Needed to test if files are already open and unavailable
-	Private Declare Function Open Lib "kernel32" Alias "_open" (ByVal lpPathName As String, ByVal iReadWrite As Integer) As Integer
-	Private Declare Function Close Lib "kernel32" Alias "_close" (ByVal hFile As Integer) As Integer
+	Private Declare Function Open Lib "kernel32" Alias "_lopen" (ByVal lpPathName As String, ByVal iReadWrite As Integer) As Integer
+	Private Declare Function Close Lib "kernel32" Alias "_lclose" (ByVal hFile As Integer) As Integer
 
 	'MS Windows started module constants
 	Private Const SW_NORMAL As Short = 1
@@ -150,6 +150,7 @@ Module modFileIOUtils
 		Try
 			' Start from the back of the sInput and walk forward
 			iPeriodCharPos = InStr(1, StrReverse(sInput), ".")
+			If InStr(1, FileNameFromPathAndName(sInput), ".") = 0 Then iPeriodCharPos = 0
 			If iPeriodCharPos > 0 Then
 				' Mid takes the iPeriodCharPos - 1 characters after that period. For example, "
 				' Report.TXT " gives ".txt".
@@ -192,6 +193,7 @@ Module modFileIOUtils
 		Try
 			' Start from the back of the sInput and walk forward
 			iPeriodCharPos = InStr(1, StrReverse(sInput), ".")
+			If InStr(1, FileNameFromPathAndName(sInput), ".") = 0 Then iPeriodCharPos = 0
 			If iPeriodCharPos > 0 Then
 				' Starting Mid one past the period drops both the extension and the period, so
 				' "C:\dir\file.txt" gives "C:\dir\file".
@@ -460,9 +462,9 @@ Module modFileIOUtils
 		On Error GoTo LocErr
 		Dim lReturn As Long
 		lReturn = WinExecute(hwnd, "open", sFullPath, sParameters, sDefPath, iWinMode, bDisplayErrors)
-		' Results below 32 are treated as failure. Errors raised by the call itself jump to LocErr
-		' and also give False.
-		If lReturn < 32 Then
+		' Results of 32 and below are treated as failure. Errors raised by the call itself jump to
+		' LocErr and also give False.
+		If lReturn <= 32 Then
 			OpenFile = False
 		Else
 			OpenFile = True
@@ -524,9 +526,9 @@ LocErr:
 			' This is checked first so that Asc never receives an empty string.
 			If sUrl = "" Then
 				IsWebAddress = False
-			ElseIf Asc(Mid(sUrl.ToUpper, 1, 1)) >= Asc("A") And Asc(Mid(sUrl.ToUpper, 1, 1)) <= Asc("Z") Then 
-				IsWebAddress = True
-			ElseIf Not (InStr(1, sUrl.ToUpper.Trim, "HTTP://") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "WWW.") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "FTP://") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "MAILTO:") = 0) Then 
+			ElseIf Not (Asc(Mid(sUrl.ToUpper, 1, 1)) >= Asc("A") And Asc(Mid(sUrl.ToUpper, 1, 1)) <= Asc("Z")) Then 
+				IsWebAddress = False
+			ElseIf Not (InStr(1, sUrl.ToUpper.Trim, "HTTP://") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "HTTPS://") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "WWW.") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "FTP://") = 0) Or Not (InStr(1, sUrl.ToUpper.Trim, "MAILTO:") = 0) Then 
 				IsWebAddress = True
 			Else
 				IsWebAddress = False
@@ -543,7 +545,7 @@ LocErr:
 	'Purpose....: Actual window execution function
 	'Incoming...: Path to use if sCommandLine does not have an absolute
 	'             valid filename, and how the window should appear when it is shown
-	'Return.....: ShellExecute result (less than 32 as error)
+	'Return.....: ShellExecute result (32 or less as error)
 	'=============================================================================
 	Private Function WinExecute(ByVal hwnd As Integer, ByVal sCmd As String, ByVal sCommandLine As String, Optional ByVal sParameters As String = "", Optional ByVal sDefPath As String = "C:\", Optional ByVal iWinMode As Integer = SW_NORMAL, Optional ByVal bDisplayErrors As Boolean = True) As Long
 		
@@ -555,7 +557,7 @@ LocErr:
 		lReturn = ShellExecute(hwnd, sCmd, sCommandLine, sParameters, sDefPath, iWinMode)
 		' When bDisplayErrors is False nothing is shown and the caller decides.
 		' SE_ERR_ASSOCINCOMPLETE has no case of its own and falls to the unknown-error message.
-		If lReturn < 32 And bDisplayErrors Then
+		If lReturn <= 32 And bDisplayErrors Then
 			Select Case lReturn
 				Case ERROR_OUT_OF_RESOURCES
 					MsgBox("Out of System Resources: ", MsgBoxStyle.Exclamation, "File Execution Error")

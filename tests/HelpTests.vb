@@ -55,8 +55,11 @@ Public Class HelpTests
         Dim sRecord As String = RecordOpener()
         frm.mnuHelp_Website.PerformClick()
         frm.mnuHelp_ReleaseNotes.PerformClick()
-        WaitFor(Function() IO.File.Exists(sRecord) AndAlso IO.File.ReadAllLines(sRecord).Length = 2, 10)
-        Assert.That(IO.File.ReadAllLines(sRecord), [Is].EquivalentTo({"http://www.Lorsaren.net", "http://www.Lorsaren.net/documentation/Check5_Release_Log.txt"}))
+        ' An address without its protocol gets http:// in front; one with it goes as it is.
+        LaunchWebBrowser(frm.Handle.ToInt32, "example.com")
+        LaunchWebBrowser(frm.Handle.ToInt32, "https://example.com/notes")
+        WaitFor(Function() IO.File.Exists(sRecord) AndAlso IO.File.ReadAllLines(sRecord).Length = 4, 10)
+        Assert.That(IO.File.ReadAllLines(sRecord), [Is].EquivalentTo({"http://www.Lorsaren.net", "http://www.Lorsaren.net/documentation/Check5_Release_Log.txt", "http://example.com", "https://example.com/notes"}))
     End Sub
 
     <Test>
