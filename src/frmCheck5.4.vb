@@ -265,7 +265,8 @@ Partial Public Class frmCheck5
             If mbFileFloatProcessing = True Then Exit Sub
             mbFileFloatProcessing = True
 
-            For Each lFile In mlistFloatFiles
+            ' A copy is walked, since expired entries are removed from the list inside the loop.
+            For Each lFile In mlistFloatFiles.ToArray
                 'Check if this should reset now...
                 If DateDiff(DateInterval.Second, Now, lFile.dResetAt) < 0 Then
                     'Set it back...

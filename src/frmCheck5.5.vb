@@ -492,10 +492,10 @@ Partial Public Class frmCheck5
 				' Add a row of data
 				'
 				For i = 1 To lv5.Columns.Count - 1
-					' The loop starts at column 1, so column 0 is never copied, and because i is
-					' always above 0, every row begins with a tab. With four columns a row reads
-					' tab, A, tab, B, tab, C.
-					If i > 0 Then sAdd = sAdd & vbTab
+					' The loop starts at column 1, so column 0, the icon, is never copied, and a
+					' tab goes before every column after it. With four columns a row reads
+					' A, tab, B, tab, C.
+					If i > 1 Then sAdd = sAdd & vbTab
 					sAdd = sAdd & itm.SubItems(i).Text
 				Next
 				'

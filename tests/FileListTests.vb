@@ -133,7 +133,7 @@ Public Class FileListTests
         frm.mnuFileList_CopyChecksum.PerformClick()
         Assert.That(Clipboard.GetText, [Is].EqualTo("900150983CD24FB0D6963F7D28E17F72"))
         frm.mnuFileList_CopyLineData.PerformClick()
-        Assert.That(Clipboard.GetText, [Does].StartWith(vbTab & msFolder).And.Contains(vbTab & "f0.txt" & vbTab & "900150983CD24FB0D6963F7D28E17F72" & vbTab & "3" & vbTab))
+        Assert.That(Clipboard.GetText, [Does].StartWith(msFolder).And.Contains(vbTab & "f0.txt" & vbTab & "900150983CD24FB0D6963F7D28E17F72" & vbTab & "3" & vbTab))
     End Sub
 
     <Test>
