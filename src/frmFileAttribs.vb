@@ -554,8 +554,11 @@ Public Class frmFileAttribs
                 End Try
             Next
 
-            If liErrTotal = 0 Then mbDataChanged = False
-            If liErrTotal > 0 Then MsgBox(liErrTotal.ToString & " file(s) could not be changed.", MsgBoxStyle.Exclamation, "Error Saving File Attributes")
+            If liErrTotal = 0 Then
+                mbDataChanged = False
+            Else
+                MsgBox(liErrTotal.ToString & " file(s) could not be changed.", MsgBoxStyle.Exclamation, "Error Saving File Attributes")
+            End If
 
         Catch ex As Exception
             MsgBox("An error occurred while saving your file names:" & vbCrLf & _
