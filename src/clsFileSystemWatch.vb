@@ -87,7 +87,7 @@ Class clsFileSystemWatch
         End Try
         Return bRetVal
     End Function
-    Friend Function MontirObjFromPath(ByVal sFolder As String) As System.IO.FileSystemWatcher
+    Friend Function MonitorObjFromPath(ByVal sFolder As String) As System.IO.FileSystemWatcher
         Dim oFSW As System.IO.FileSystemWatcher
         Dim oRetVal As System.IO.FileSystemWatcher = Nothing
         Try
@@ -107,7 +107,7 @@ Class clsFileSystemWatch
         Dim oFSW As System.IO.FileSystemWatcher
         Try
             ' Returns Nothing when no watcher has exactly this path, which gives False below.
-            oFSW = MontirObjFromPath(sFolder_From)
+            oFSW = MonitorObjFromPath(sFolder_From)
             If Not IsNothing(oFSW) Then
                 ' Raising is turned off while the path changes. If the new path is rejected, the
                 ' exception is caught and False is returned.

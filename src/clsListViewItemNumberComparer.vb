@@ -18,17 +18,17 @@ Class clsListViewItemNumberComparer
     End Sub
 
     Friend Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-        Dim dtX As Decimal
-        Dim dtY As Decimal
+        Dim decX As Decimal
+        Dim decY As Decimal
         Dim iReturnVal As Integer
 
         Try
             ' Blank or non-numeric text in either cell throws here, so that pair is compared as
             ' text instead.
-            dtX = Convert.ToDecimal(CType(x, ListViewItem).SubItems(col).Text)
-            dtY = Convert.ToDecimal(CType(y, ListViewItem).SubItems(col).Text)
+            decX = Convert.ToDecimal(CType(x, ListViewItem).SubItems(col).Text)
+            decY = Convert.ToDecimal(CType(y, ListViewItem).SubItems(col).Text)
 
-            iReturnVal = Decimal.Compare(dtX, dtY)
+            iReturnVal = Decimal.Compare(decX, decY)
         Catch ex As Exception
             iReturnVal = String.Compare(CType(x, ListViewItem).SubItems(col).Text, CType(y, ListViewItem).SubItems(col).Text)
         End Try

@@ -41,7 +41,7 @@ Friend Class clsPrgmUpdate
 		'   The version text file has up to three lines: the latest version number
 		'   of the program, the download URL and update notes.
 		'#####################################
-		On Error GoTo changed
+		On Error GoTo UpdateCheckError
 
 		Dim sMsg As String
 		Dim MbResult As MsgBoxResult
@@ -73,7 +73,7 @@ Friend Class clsPrgmUpdate
 			' notes stay whole.
 			sProgUpdateArr = Split(sProgUpdatesData, vbCrLf, 3)
 			If UBound(sProgUpdateArr) = -1 Then
-				GoTo changed
+				GoTo UpdateCheckError
 			Else
 				If UBound(sProgUpdateArr) = 0 Then
 					sLatestProgVersion = CStr(sProgUpdateArr(0))
@@ -134,7 +134,7 @@ Friend Class clsPrgmUpdate
 		End If
 		Exit Function
 
-changed:
+UpdateCheckError:
 		' Reached through On Error from any runtime error above. Shown if either message flag is
 		' set.
 		If bShowNEGATIVEMsgboxes Or bShowPOSITIVEMsgboxes Then
@@ -183,8 +183,8 @@ changed:
 		On Error GoTo exits
 
 		Dim iNextSeparator As Integer
-		Dim iPast_Minor As Integer
-		Dim iPast_Remainder As Integer
+		Dim iMinorSeparator As Integer
+		Dim iRemainderSeparator As Integer
 
 		Dim ip_Major_PastVer As String
 		Dim ip_Minor_PastVer As String
@@ -194,8 +194,8 @@ changed:
 
 		' Initialize variable...
 		iNextSeparator = 0
-		iPast_Minor = 0
-		iPast_Remainder = 0
+		iMinorSeparator = 0
+		iRemainderSeparator = 0
 		ip_Major_PastVer = ""
 		ip_Minor_PastVer = ""
 		ip_Remainder_PastVer = ""
@@ -230,17 +230,17 @@ changed:
 			ip_Major_PastVer = Mid(sPastVer, 1, iNextSeparator - 1)
 
 			' Split by first separator (".") find next one
-			iPast_Minor = InStr(iNextSeparator + 1, sPastVer, ".")
-			If iPast_Minor > 0 Then
+			iMinorSeparator = InStr(iNextSeparator + 1, sPastVer, ".")
+			If iMinorSeparator > 0 Then
 				' Found minor version number
-				ip_Minor_PastVer = Mid(sPastVer, iNextSeparator + 1, iPast_Minor - iNextSeparator - 1)
-				iPast_Remainder = InStr(iPast_Minor + 1, sPastVer, ".")
-				If iPast_Remainder > 0 Then
+				ip_Minor_PastVer = Mid(sPastVer, iNextSeparator + 1, iMinorSeparator - iNextSeparator - 1)
+				iRemainderSeparator = InStr(iMinorSeparator + 1, sPastVer, ".")
+				If iRemainderSeparator > 0 Then
 					' Found remainder version number
-					ip_Remainder_PastVer = Mid(sPastVer, iPast_Minor + 1, iPast_Remainder - iPast_Minor - 1)
+					ip_Remainder_PastVer = Mid(sPastVer, iMinorSeparator + 1, iRemainderSeparator - iMinorSeparator - 1)
 				Else
 					' Didn't find another separator, must be remainder so get rest of string
-					ip_Remainder_PastVer = Mid(sPastVer, iPast_Minor + 1)
+					ip_Remainder_PastVer = Mid(sPastVer, iMinorSeparator + 1)
 				End If
 			Else
 				' Didn't find another separator, must be minor so get rest of string as minor
@@ -268,17 +268,17 @@ changed:
 			ip_Major_CurrVer = Mid(sCurrVer, 1, iNextSeparator - 1)
 
 			' Split by first separator (".") find next one
-			iPast_Minor = InStr(iNextSeparator + 1, sCurrVer, ".")
-			If iPast_Minor > 0 Then
+			iMinorSeparator = InStr(iNextSeparator + 1, sCurrVer, ".")
+			If iMinorSeparator > 0 Then
 				' Found minor version number
-				ip_Minor_CurrVer = Mid(sCurrVer, iNextSeparator + 1, iPast_Minor - iNextSeparator - 1)
-				iPast_Remainder = InStr(iPast_Minor + 1, sCurrVer, ".")
-				If iPast_Remainder > 0 Then
+				ip_Minor_CurrVer = Mid(sCurrVer, iNextSeparator + 1, iMinorSeparator - iNextSeparator - 1)
+				iRemainderSeparator = InStr(iMinorSeparator + 1, sCurrVer, ".")
+				If iRemainderSeparator > 0 Then
 					' Found remainder version number
-					ip_Remainder_CurrVer = Mid(sCurrVer, iPast_Minor + 1, iPast_Remainder - iPast_Minor - 1)
+					ip_Remainder_CurrVer = Mid(sCurrVer, iMinorSeparator + 1, iRemainderSeparator - iMinorSeparator - 1)
 				Else
 					' Didn't find another separator, must be remainder so get rest of string
-					ip_Remainder_CurrVer = Mid(sCurrVer, iPast_Minor + 1)
+					ip_Remainder_CurrVer = Mid(sCurrVer, iMinorSeparator + 1)
 				End If
 			Else
 				' Didn't find another separator, must be minor so get rest of string as minor
@@ -334,23 +334,23 @@ exits:
 	''' web address or the download throws.
 	''' </summary>
 	Private Function ReadWebFile(ByRef sUrl As String) As String
-		Dim sH As String
+		Dim sFileText As String
 
-		sH = ""
+		sFileText = ""
 
 		Try
 			If IsWebAddress(sUrl) Then
 				Using client As New System.Net.WebClient()
 					Dim sStuff As String
 					sStuff = client.DownloadString(sUrl)
-					sH = sStuff
+					sFileText = sStuff
 				End Using
 			End If
 		Catch ex As Exception
 			' An unreadable file gives an empty string
 		End Try
 
-		ReadWebFile = sH
+		ReadWebFile = sFileText
 
 	End Function
 

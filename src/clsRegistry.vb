@@ -125,7 +125,7 @@ Class clsRegistry
         ' Prerequisites:  None
         ' Called By:      get<yourcustomsetting> functions
         ' Side Effects:   None
-        Dim frmGetSetting As Microsoft.Win32.RegistryKey
+        Dim objRegistry As Microsoft.Win32.RegistryKey
         Dim objRegSetting As Microsoft.Win32.RegistryKey = Nothing
 
         Dim Error_Desc As String = ""
@@ -136,17 +136,17 @@ Class clsRegistry
 
         Select Case lKeyRoot
             Case HKEY_CLASSES_ROOT
-                frmGetSetting = Microsoft.Win32.Registry.ClassesRoot
+                objRegistry = Microsoft.Win32.Registry.ClassesRoot
             Case HKEY_CURRENT_USER
-                frmGetSetting = Microsoft.Win32.Registry.CurrentUser
+                objRegistry = Microsoft.Win32.Registry.CurrentUser
             Case HKEY_LOCAL_MACHINE
-                frmGetSetting = Microsoft.Win32.Registry.LocalMachine
+                objRegistry = Microsoft.Win32.Registry.LocalMachine
         End Select
         '
         Try
             ' Opens the key read-only. If the key is absent, the method returns False with sKeyVal
             ' left as "".
-            objRegSetting = frmGetSetting.OpenSubKey(sKeyName)
+            objRegSetting = objRegistry.OpenSubKey(sKeyName)
             If Not objRegSetting Is Nothing Then
                 ' If the value name is absent, GetValue returns Nothing and ToString throws. The
                 ' catch then returns False, so False means the key or value is missing or unreadable.

@@ -208,7 +208,7 @@ Class clsSettings
         End Set
     End Property
     '
-    Friend Property MonitoreFolders() As String
+    Friend Property MonitoredFolders() As String
         Get
             ' This is a single string stored as one registry value.
             Return _sMonitoredFolders

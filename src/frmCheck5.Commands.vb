@@ -261,7 +261,7 @@ Partial Public Class frmCheck5
         End Try
     End Sub
 
-    Private Sub mnuFils_QuickSum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFils_QuickSum.Click
+    Private Sub mnuFile_QuickSum_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_QuickSum.Click
         OpenFileDialog.Multiselect = False
         If OpenFileDialog.ShowDialog(Me) = DialogResult.OK Then ShowQuickChecksum(OpenFileDialog.FileName)
         OpenFileDialog.Multiselect = True
@@ -302,7 +302,7 @@ Partial Public Class frmCheck5
         frmFileAttribs.Show()
     End Sub
 
-    Private Sub mnuFIle_QuickAttribs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFIle_QuickAttribs.Click
+    Private Sub mnuFile_QuickAttribs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFile_QuickAttribs.Click
         If OpenFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         frmFileAttribs.ImportFileList(OpenFileDialog.FileNames, False)
         frmFileAttribs.Show()

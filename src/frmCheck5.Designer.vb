@@ -8,7 +8,7 @@ Friend WithEvents SS_Spring As System.Windows.Forms.ToolStripStatusLabel
 Friend WithEvents SS_Grid As System.Windows.Forms.ToolStripStatusLabel
 Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
 Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-Friend WithEvents mnuFils_QuickSum As System.Windows.Forms.ToolStripMenuItem
+Friend WithEvents mnuFile_QuickSum As System.Windows.Forms.ToolStripMenuItem
 Friend WithEvents mnuFile_Exit As System.Windows.Forms.ToolStripMenuItem
 Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
 Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog

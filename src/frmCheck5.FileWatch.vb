@@ -7,7 +7,7 @@ Partial Public Class frmCheck5
 #Region " Event Monitoring: FileWatch "
   Private Sub oFSW_FileRenamed(ByVal sOldFilePathAndName As String, ByVal sNewFilePathAndName As String) Handles oFSW.FileRenamed
     Try
-      Static sDestType As String = ""
+      Static sDestMD5 As String = ""
       Static sDestSize As String = ""
 
       Dim oLI As ListViewItem
@@ -26,7 +26,7 @@ Partial Public Class frmCheck5
         End If
 
         ' effect here
-        sDestType = ""
+        sDestMD5 = ""
         ' These are cleared on every event so a path with no row logs empty type and size, not the
         ' last file's values.
         sDestSize = ""
@@ -42,7 +42,7 @@ Partial Public Class frmCheck5
             Call CalculateLineData(oLI)
             ' Type and size are read after CalculateLineData so the log gets the recalculated
             ' values.
-            sDestType = oLI.SubItems(3).Text
+            sDestMD5 = oLI.SubItems(3).Text
             sDestSize = oLI.SubItems(4).Text
             ' Only numeric sizes are reformatted; other text is logged as it stands.
             If IsNumeric(sDestSize) Then
@@ -54,7 +54,7 @@ Partial Public Class frmCheck5
 
         If (mnuLogging.CheckState = CheckState.Checked) AndAlso _
            (mnuLogEvent_Renamed.CheckState = CheckState.Checked) Then
-          Call frmLogging.CreateEventLogEntry(enFileEventType.Rename, sOldFilePathAndName, sDestType, sDestSize, sNewFilePathAndName, "", "")
+          Call frmLogging.CreateEventLogEntry(enFileEventType.Rename, sOldFilePathAndName, sDestMD5, sDestSize, sNewFilePathAndName, "", "")
         End If
 
         ' record events
@@ -71,7 +71,7 @@ Partial Public Class frmCheck5
 
   Private Sub oFSW_FileDeleted(ByVal sFilePathAndName As String) Handles oFSW.FileDeleted
     Try
-      Static sDestType As String = ""
+      Static sDestMD5 As String = ""
       Static sDestSize As String = ""
 
       Dim oLI As ListViewItem
@@ -87,13 +87,13 @@ Partial Public Class frmCheck5
         End If
 
         ' effect here
-        sDestType = ""
+        sDestMD5 = ""
         sDestSize = ""
         For Each oLI In lv5.Items
           ' this is the deleted item, full path and name
           If String.Concat(oLI.SubItems(1).Text, oLI.SubItems(2).Text) = sFilePathAndName Then
             ' found it, change info
-            sDestType = oLI.SubItems(3).Text
+            sDestMD5 = oLI.SubItems(3).Text
             sDestSize = oLI.SubItems(4).Text
             If IsNumeric(sDestSize) Then
               sDestSize = FileSizeDynamicText(sDestSize, True)
@@ -111,7 +111,7 @@ Partial Public Class frmCheck5
 
         If (mnuLogging.CheckState = CheckState.Checked) AndAlso _
            (mnuLogEvent_Deleted.CheckState = CheckState.Checked) Then
-          Call frmLogging.CreateEventLogEntry(enFileEventType.Delete, sFilePathAndName, sDestType, sDestSize, "", "", "")
+          Call frmLogging.CreateEventLogEntry(enFileEventType.Delete, sFilePathAndName, sDestMD5, sDestSize, "", "", "")
         End If
 
         ' record events

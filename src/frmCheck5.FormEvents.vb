@@ -143,7 +143,7 @@ Partial Public Class frmCheck5
     End Sub
 
     Private Sub frmCheck5_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim X, sTemp As String
+        Dim sTemp As String
         Dim liItem As ListViewItem
 
         Try
@@ -167,7 +167,7 @@ Partial Public Class frmCheck5
                 sTemp = sTemp & liItem.Text
             Next
 
-            oSettings.MonitoreFolders = sTemp
+            oSettings.MonitoredFolders = sTemp
 
 
             'Save parameter settings
@@ -212,7 +212,7 @@ Partial Public Class frmCheck5
 
         Try
             'Load Folders Being Monitored
-            sFolders = Split(oSettings.MonitoreFolders, "|")
+            sFolders = Split(oSettings.MonitoredFolders, "|")
 
             ' Split on an empty string returns one empty element, so an empty first element means
             ' no folders were saved.

@@ -15,8 +15,8 @@ Partial Public Class frmCheck5
         Me.MenuStrip = New System.Windows.Forms.MenuStrip()
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuFile_QuickFileNames = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuFIle_QuickAttribs = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuFils_QuickSum = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFile_QuickAttribs = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuFile_QuickSum = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuFile_Export = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem5 = New System.Windows.Forms.ToolStripSeparator()
@@ -216,7 +216,7 @@ Partial Public Class frmCheck5
         '
         'FileToolStripMenuItem
         '
-        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile_QuickFileNames, Me.mnuFIle_QuickAttribs, Me.mnuFils_QuickSum, Me.ToolStripMenuItem7, Me.mnuFile_Export, Me.ToolStripMenuItem5, Me.mnuFile_Exit})
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFile_QuickFileNames, Me.mnuFile_QuickAttribs, Me.mnuFile_QuickSum, Me.ToolStripMenuItem7, Me.mnuFile_Export, Me.ToolStripMenuItem5, Me.mnuFile_Exit})
         Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
         Me.FileToolStripMenuItem.Size = New System.Drawing.Size(37, 20)
         Me.FileToolStripMenuItem.Text = "&File"
@@ -230,27 +230,27 @@ Partial Public Class frmCheck5
         Me.mnuFile_QuickFileNames.Text = "Quick file name maintenance..."
         Me.mnuFile_QuickFileNames.ToolTipText = "Alter a group of file names quickly without adding them to the file list grid"
         '
-        'mnuFIle_QuickAttribs
+        'mnuFile_QuickAttribs
         '
-        Me.mnuFIle_QuickAttribs.Image = CType(resources.GetObject("mnuFIle_QuickAttribs.Image"), System.Drawing.Image)
-        Me.mnuFIle_QuickAttribs.Name = "mnuFIle_QuickAttribs"
-        Me.mnuFIle_QuickAttribs.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
+        Me.mnuFile_QuickAttribs.Image = CType(resources.GetObject("mnuFile_QuickAttribs.Image"), System.Drawing.Image)
+        Me.mnuFile_QuickAttribs.Name = "mnuFile_QuickAttribs"
+        Me.mnuFile_QuickAttribs.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
             Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
-        Me.mnuFIle_QuickAttribs.Size = New System.Drawing.Size(328, 22)
-        Me.mnuFIle_QuickAttribs.Text = "Quick file attribute maintenance..."
-        Me.mnuFIle_QuickAttribs.ToolTipText = "Alter a group of file attributes quickly without adding them to the file list gri" &
+        Me.mnuFile_QuickAttribs.Size = New System.Drawing.Size(328, 22)
+        Me.mnuFile_QuickAttribs.Text = "Quick file attribute maintenance..."
+        Me.mnuFile_QuickAttribs.ToolTipText = "Alter a group of file attributes quickly without adding them to the file list gri" &
     "d"
         '
-        'mnuFils_QuickSum
+        'mnuFile_QuickSum
         '
-        Me.mnuFils_QuickSum.Image = CType(resources.GetObject("mnuFils_QuickSum.Image"), System.Drawing.Image)
-        Me.mnuFils_QuickSum.Name = "mnuFils_QuickSum"
-        Me.mnuFils_QuickSum.ShortcutKeys = CType((((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
+        Me.mnuFile_QuickSum.Image = CType(resources.GetObject("mnuFile_QuickSum.Image"), System.Drawing.Image)
+        Me.mnuFile_QuickSum.Name = "mnuFile_QuickSum"
+        Me.mnuFile_QuickSum.ShortcutKeys = CType((((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) _
             Or System.Windows.Forms.Keys.Alt) _
             Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
-        Me.mnuFils_QuickSum.Size = New System.Drawing.Size(328, 22)
-        Me.mnuFils_QuickSum.Text = "Quick file checksum..."
-        Me.mnuFils_QuickSum.ToolTipText = "Browse for an individual file to view information for - this file will not be ad" &
+        Me.mnuFile_QuickSum.Size = New System.Drawing.Size(328, 22)
+        Me.mnuFile_QuickSum.Text = "Quick file checksum..."
+        Me.mnuFile_QuickSum.ToolTipText = "Browse for an individual file to view information for - this file will not be ad" &
     "ded to the grid"
         '
         'ToolStripMenuItem7

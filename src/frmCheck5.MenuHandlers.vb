@@ -844,9 +844,8 @@ Partial Public Class frmCheck5
         Static lvItem As ListViewItem = Nothing
         ' Static locals keep their values between calls, so they are cleared before each use
         ' below.
-        Static sTime As String = ""
+        Static sMD5 As String = ""
         Static sSize As String = ""
-        Static sUnit As String
         '
         Try
 
@@ -870,13 +869,13 @@ Partial Public Class frmCheck5
                 Exit Sub
             End If
 
-            sTime = ""
+            sMD5 = ""
             sSize = ""
 
             ' If AddFileToGrid returns Nothing, the next line throws and the empty Catch ends the
             ' call with nothing logged.
             lvItem = AddFileToGrid(sFilePathAndName, True, csIcon_MonitoredFile)
-            sTime = lvItem.SubItems(3).Text
+            sMD5 = lvItem.SubItems(3).Text
             sSize = lvItem.SubItems(4).Text
             ' The size is formatted only when the cell holds a number; any other text is logged as
             ' it stands.
@@ -893,7 +892,7 @@ Partial Public Class frmCheck5
                     frmLogging.CreateEventLogEntry( _
                         enFileEventType.Create, _
                         sFilePathAndName, _
-                        sTime, _
+                        sMD5, _
                         sSize, _
                         "", _
                         "", _
@@ -944,8 +943,8 @@ Partial Public Class frmCheck5
         '
         ' --------------------------------------------------------------------------------
         '
-        Static sTimeBefore As String = ""
-        Static sTimeAfter As String = ""
+        Static sMD5Before As String = ""
+        Static sMD5After As String = ""
         Static sSizeBefore As String = ""
         Static sSizeAfter As String = ""
         Dim lvChangedItem As ListViewItem
@@ -984,9 +983,9 @@ Partial Public Class frmCheck5
                 '
                 ' Evaluate each line of the grid for current path and filename
                 '
-                sTimeBefore = ""
+                sMD5Before = ""
                 sSizeBefore = ""
-                sTimeAfter = ""
+                sMD5After = ""
                 sSizeAfter = ""
                 '
                 For Each lvChangedItem In lv5.Items
@@ -995,7 +994,7 @@ Partial Public Class frmCheck5
                         '
                         ' We found a match; record its starting time and size
                         '
-                        sTimeBefore = lvChangedItem.SubItems(3).Text
+                        sMD5Before = lvChangedItem.SubItems(3).Text
                         ' With several matching rows, the before/after values logged are those of
                         ' the last match.
                         sSizeBefore = lvChangedItem.SubItems(4).Text
@@ -1007,7 +1006,7 @@ Partial Public Class frmCheck5
                         '
                         ' Record the ending time and size
                         '
-                        sTimeAfter = lvChangedItem.SubItems(3).Text
+                        sMD5After = lvChangedItem.SubItems(3).Text
                         sSizeAfter = lvChangedItem.SubItems(4).Text
                         If IsNumeric(sSizeAfter) Then sSizeAfter = FileSizeDynamicText(sSizeAfter, True)
                         '
@@ -1019,21 +1018,21 @@ Partial Public Class frmCheck5
                     '
                 Next
                 '
-                ' If logging is enabled and times/sizes/whatever are different,
+                ' If logging is enabled and checksums/sizes/whatever are different,
                 '   write an entry.
                 '
                 If mnuLogging.CheckState = CheckState.Checked Then
                     If mnuLogEvent_Changed.CheckState = CheckState.Checked Then
                         '
-                        If (sTimeBefore <> sTimeAfter) Or ((sTimeBefore = "") Or (sTimeAfter = "")) Then
+                        If (sMD5Before <> sMD5After) Or ((sMD5Before = "") Or (sMD5After = "")) Then
                             '
                             frmLogging.CreateEventLogEntry( _
                                 enFileEventType.Change, _
                                 sFilePathAndName, _
-                                sTimeBefore, _
+                                sMD5Before, _
                                 sSizeBefore, _
                                 "", _
-                                sTimeAfter, _
+                                sMD5After, _
                                 sSizeAfter _
                             )
                             '

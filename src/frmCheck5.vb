@@ -23,7 +23,7 @@ Partial Public Class frmCheck5
     Friend WithEvents mnuLogEvent_Changed As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuLogEvent_Deleted As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuFile_QuickFileNames As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuFIle_QuickAttribs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFile_QuickAttribs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuLogEvent_Renamed As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tstxtLogPath As System.Windows.Forms.ToolStripTextBox
     Friend WithEvents mnuLogging_Sep1 As System.Windows.Forms.ToolStripSeparator

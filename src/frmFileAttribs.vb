@@ -30,7 +30,7 @@ Public Class frmFileAttribs
     ''' </summary>
     Dim mbFilesFromLVGrid As Boolean = True
 
-    Private Sub frmFilenameMaint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmFileAttribs_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             oSettings.RegRecallFormDimensions(Me) ' get user settings of dimensions from the registry or set reasonable defaults.
 
