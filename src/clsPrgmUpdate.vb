@@ -102,7 +102,7 @@ Friend Class clsPrgmUpdate
 								sMsg = "A new version of " & sAppName & " is available!" & vbCrLf & vbCrLf & "You are running version " & CStr(iCurrAppMajor) & "." & CStr(iCurrAppMinor) & "." & CStr(iCurrAppRev) & vbCrLf & "The latest version is " & sLatestProgVersion & vbCrLf & vbCrLf & IIf(sProgVersionUpdateNotes = "", "", sProgVersionUpdateNotes & vbCrLf & vbCrLf).ToString() & "Would you like to download the latest version now?   "
 								MbResult = MsgBox(sMsg, vbYesNo + vbQuestion, "New Version Of " & sAppName & " Available!")
 								If MbResult = MsgBoxResult.Yes Then
-									LaunchWebBrowser(iWinHandle, sProgVersionUpdateURL, 1)
+									LaunchWebBrowser(iWinHandle, sProgVersionUpdateURL, AppWinStyle.NormalFocus)
 									bProgShouldClose = True
 								Else
 									' Msgbox answer was no...do I want to give them information on the app?

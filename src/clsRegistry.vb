@@ -15,10 +15,10 @@ Class clsRegistry
         Dim dwBuildNumber As Integer
         Dim dwPlatformId As Integer
         ''' <summary>
-        ''' The 128 here is what makes the structure 148 bytes, the size GetOsVersion declares.
+        ''' Its 128 characters are what make the structure 148 bytes, the size GetOsVersion declares.
         ''' </summary>
-        <VBFixedString(128), _
-         System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=128)> Public szCSDVersion() As Char
+        <VBFixedString(ciFixedLengthStringLength), _
+         System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=ciFixedLengthStringLength)> Public szCSDVersion() As Char
     End Structure
     Private Structure SECURITY_ATTRIBUTES
         Dim nLength As Integer
@@ -57,13 +57,13 @@ Class clsRegistry
     ''' Evaluates to &amp;HF0000 + &amp;H3F = &amp;HF003F. DeleteApplicationKey opens the key with
     ''' these rights.
     ''' </summary>
-    Const KEY_ALL_ACCESS = STANDARD_RIGHTS_REQUIRED + &H1 + &H2 + &H4 + &H8 + _
-                                &H10 + &H20
+    Const KEY_ALL_ACCESS = STANDARD_RIGHTS_REQUIRED + KEY_QUERY_VALUE + KEY_SET_VALUE + KEY_CREATE_SUB_KEY + KEY_ENUMERATE_SUB_KEYS + _
+                                KEY_NOTIFY + KEY_CREATE_LINK
     ''' <summary>
     ''' Evaluates to &amp;H20019, and KEY_WRITE below evaluates to &amp;H20006.
     ''' </summary>
-    Const KEY_READ = &H1 + &H8 + &H10 + &H20000
-    Const KEY_WRITE = &H2 + &H4 + &H20000
+    Const KEY_READ = KEY_QUERY_VALUE + KEY_ENUMERATE_SUB_KEYS + KEY_NOTIFY + STANDARD_RIGHTS_READ
+    Const KEY_WRITE = KEY_SET_VALUE + KEY_CREATE_SUB_KEY + STANDARD_RIGHTS_WRITE
     Const KEY_EXECUTE = KEY_READ
     '
     Const HKEY_CLASSES_ROOT As Integer = &H80000000

@@ -250,7 +250,7 @@ Partial Public Class frmCheck5
         Try
             Using oWriter As New IO.StreamWriter(sFile, False)
                 For Each itm In lv5.Items
-                    For i = 1 To lv5.Columns.Count - 1
+                    For i = ciColPath To lv5.Columns.Count - 1
                         oWriter.Write(itm.SubItems(i).Text & If(i < lv5.Columns.Count - 1, vbTab, vbNewLine))
                     Next
                 Next

@@ -35,15 +35,15 @@ Partial Public Class frmCheck5
         ' matching row is updated.
         For Each oLI In lv5.Items
           ' this is the renamed item, full path and name
-          If String.Concat(oLI.SubItems(1).Text, oLI.SubItems(2).Text) = sOldFilePathAndName Then
+          If String.Concat(oLI.SubItems(ciColPath).Text, oLI.SubItems(ciColName).Text) = sOldFilePathAndName Then
             ' found it, change info
-            oLI.SubItems(1).Text = FilePathFromPathAndName(sNewFilePathAndName, True)
-            oLI.SubItems(2).Text = FileNameFromPathAndName(sNewFilePathAndName)
+            oLI.SubItems(ciColPath).Text = FilePathFromPathAndName(sNewFilePathAndName, True)
+            oLI.SubItems(ciColName).Text = FileNameFromPathAndName(sNewFilePathAndName)
             Call CalculateLineData(oLI)
             ' Type and size are read after CalculateLineData so the log gets the recalculated
             ' values.
-            sDestMD5 = oLI.SubItems(3).Text
-            sDestSize = oLI.SubItems(4).Text
+            sDestMD5 = oLI.SubItems(ciColMD5).Text
+            sDestSize = oLI.SubItems(ciColSize).Text
             ' Only numeric sizes are reformatted; other text is logged as it stands.
             If IsNumeric(sDestSize) Then
               sDestSize = FileSizeDynamicText(sDestSize, True)
@@ -91,10 +91,10 @@ Partial Public Class frmCheck5
         sDestSize = ""
         For Each oLI In lv5.Items
           ' this is the deleted item, full path and name
-          If String.Concat(oLI.SubItems(1).Text, oLI.SubItems(2).Text) = sFilePathAndName Then
+          If String.Concat(oLI.SubItems(ciColPath).Text, oLI.SubItems(ciColName).Text) = sFilePathAndName Then
             ' found it, change info
-            sDestMD5 = oLI.SubItems(3).Text
-            sDestSize = oLI.SubItems(4).Text
+            sDestMD5 = oLI.SubItems(ciColMD5).Text
+            sDestSize = oLI.SubItems(ciColSize).Text
             If IsNumeric(sDestSize) Then
               sDestSize = FileSizeDynamicText(sDestSize, True)
             End If

@@ -271,10 +271,10 @@ Partial Public Class frmCheck5
                 If DateDiff(DateInterval.Second, Now, lFile.dResetAt) < 0 Then
                     'Set it back...
                     For Each liItem In lv5.Items
-                        ' The row is matched on SubItems(1) & SubItems(2), the same key
+                        ' The row is matched on its path and name cells, the same key
                         ' FloatRecentFilesToTop stores in sFilePathAndName. Both places must build
                         ' it the same way.
-                        If lFile.sFilePathAndName = liItem.SubItems(1).Text & liItem.SubItems(2).Text Then
+                        If lFile.sFilePathAndName = liItem.SubItems(ciColPath).Text & liItem.SubItems(ciColName).Text Then
                             ' A deleted file stays in the list only while highlighted, then its
                             ' row is removed. Any other event gets its saved icon back.
                             If lFile.enEventType = FSWEventType.Delete Then
@@ -418,11 +418,11 @@ Partial Public Class frmCheck5
         Cursor_ShowHourglass(Me)
 
 
-        ' Column 4 sorts as a number, columns 5 to 7 as dates, and all others as text. The
-        ' comparer must match each column's contents.
-        If ch.Index = 4 Then
+        ' The size column sorts as a number, the three date columns as dates, and all others as
+        ' text. The comparer must match each column's contents.
+        If ch.Index = ciColSize Then
             lv5.ListViewItemSorter = New clsListViewItemNumberComparer(ch.Index, eSortOrder)
-        ElseIf ch.Index = 6 Or ch.Index = 5 Or ch.Index = 7 Then
+        ElseIf ch.Index = ciColMod Or ch.Index = ciColCreated Or ch.Index = ciColAccessed Then
             lv5.ListViewItemSorter = New clsListViewItemDateComparer(ch.Index, eSortOrder)
         Else
             lv5.ListViewItemSorter = New clsListViewItemComparer(ch.Index, eSortOrder)
@@ -443,7 +443,7 @@ Partial Public Class frmCheck5
 
 
     ''' <summary>
-    ''' Keeps column 0 at 25 pixels. Setting Width can raise this event again, so bInProcessing
+    ''' Keeps the icon column at 25 pixels. Setting Width can raise this event again, so bInProcessing
     ''' stops the nested call.
     ''' </summary>
     Private Sub lv5_ColumnWidthChanging(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnWidthChangingEventArgs) Handles lv5.ColumnWidthChanging
@@ -454,7 +454,7 @@ Partial Public Class frmCheck5
             If bInProcessing Then Exit Sub
             bInProcessing = True
 
-            lv5.Columns(0).Width = 25
+            lv5.Columns(ciColIcon).Width = 25
 
             bInProcessing = False
 
@@ -508,7 +508,7 @@ Partial Public Class frmCheck5
             ' For example, an event at 10:00:00 gets dResetAt 10:00:05. The timer resets it on the
             ' first tick after that time.
             strItem.dResetAt = DateAdd(DateInterval.Second, 5, Now)
-            strItem.sFilePathAndName = liCopy.SubItems(1).Text & liCopy.SubItems(2).Text
+            strItem.sFilePathAndName = liCopy.SubItems(ciColPath).Text & liCopy.SubItems(ciColName).Text
             ' The icon key must be captured before the Select Case below replaces it, since the
             ' timer restores this value.
             strItem.sOldIconImageKey = liCopy.ImageKey
@@ -519,16 +519,16 @@ Partial Public Class frmCheck5
             Select Case enEvent
                 Case FSWEventType.Create
                     liCopy.ImageKey = "Event_New.png"
-                    liCopy.Text = "    Event_New.png"
+                    liCopy.Text = csIconSpacePad & "Event_New.png"
                 Case FSWEventType.Change
                     liCopy.ImageKey = "Event_Edit.png"
-                    liCopy.Text = "    Event_Edit.png"
+                    liCopy.Text = csIconSpacePad & "Event_Edit.png"
                 Case FSWEventType.Rename
                     liCopy.ImageKey = "Event_Rename.png"
-                    liCopy.Text = "    Event_Rename.png"
+                    liCopy.Text = csIconSpacePad & "Event_Rename.png"
                 Case FSWEventType.Delete
                     liCopy.ImageKey = "Event_Delete.png"
-                    liCopy.Text = "    Event_Delete.png"
+                    liCopy.Text = csIconSpacePad & "Event_Delete.png"
             End Select
 
             If Timer_FileFloat.Enabled = False Then Timer_FileFloat.Enabled = True

@@ -20,11 +20,11 @@ Partial Public Class frmCheck5
             ' Settings must exist before anything below reads form dimensions, the log path or the
             ' logging switches. The version passed is Major.Minor.Build only, e.g. 4.5.2; Revision
             ' is left out.
-            oSettings = New clsSettings("Lorsaren", "Check5", _
+            oSettings = New clsSettings(csPublisher, csAppName, _
                                         My.Application.Info.Version.Major & "." _
                                         & My.Application.Info.Version.Minor & "." _
                                         & My.Application.Info.Version.Build, _
-                                        "<path to log file>")
+                                        frmLogging.csDefaultLogFileText)
 
             oSettings.RegRecallFormDimensions(Me)
 

@@ -204,7 +204,7 @@ Partial Public Class frmCheck5
 
 		' Because of On Error Resume Next, a failed launch ends silently.
 		LaunchWebBrowser(Me.Handle.ToInt32, _
-			"http://www.Lorsaren.net", _
+			csWebPageBase, _
 			AppWinStyle.NormalFocus _
 		)
 
@@ -249,9 +249,9 @@ Partial Public Class frmCheck5
 			If .CheckForProgramUpdates( _
 				True, _
 				True, _
-				"Check5", _
-				"http://www.Lorsaren.net/Check5/Builds/ProgVersion.txt", _
-				"http://www.Lorsaren.net/Check5.aspx", _
+				csAppName, _
+				csWebUpdateFile, _
+				csWebPage, _
 				Me.Handle.ToInt32, _
 				My.Application.Info.Version.Major, _
 				My.Application.Info.Version.Minor, _
@@ -429,9 +429,9 @@ Partial Public Class frmCheck5
 
 			For Each itm In lv5.SelectedItems
 				If sAdd = "" Then
-					sAdd = itm.SubItems(3).Text
+					sAdd = itm.SubItems(ciColMD5).Text
 				Else
-					sAdd = sAdd & vbNewLine & itm.SubItems(3).Text
+					sAdd = sAdd & vbNewLine & itm.SubItems(ciColMD5).Text
 				End If
 			Next
 
@@ -491,11 +491,11 @@ Partial Public Class frmCheck5
 				'
 				' Add a row of data
 				'
-				For i = 1 To lv5.Columns.Count - 1
-					' The loop starts at column 1, so column 0, the icon, is never copied, and a
+				For i = ciColPath To lv5.Columns.Count - 1
+					' The loop starts at the path column, so the icon column is never copied, and a
 					' tab goes before every column after it. With four columns a row reads
 					' A, tab, B, tab, C.
-					If i > 1 Then sAdd = sAdd & vbTab
+					If i > ciColPath Then sAdd = sAdd & vbTab
 					sAdd = sAdd & itm.SubItems(i).Text
 				Next
 				'
@@ -695,7 +695,7 @@ Partial Public Class frmCheck5
 				'
 				Try
 					'
-					File.Delete(lvItem.SubItems(1).Text & lvItem.SubItems(2).Text)
+					File.Delete(lvItem.SubItems(ciColPath).Text & lvItem.SubItems(ciColName).Text)
 					'
 				Catch ex As Exception
 					MsgBox("An error occurred while deleting this file:" _
@@ -751,8 +751,8 @@ Partial Public Class frmCheck5
 			'
 			For Each lvItem In lv5.SelectedItems
 				'
-				If Not lstPaths.Contains(lvItem.SubItems(1).Text) Then _
-					lstPaths.Add(lvItem.SubItems(1).Text)
+				If Not lstPaths.Contains(lvItem.SubItems(ciColPath).Text) Then _
+					lstPaths.Add(lvItem.SubItems(ciColPath).Text)
 				'
 			Next
 			'
@@ -806,7 +806,7 @@ Partial Public Class frmCheck5
 			If lv5.SelectedItems.Count > 0 Then
 				OpenFile( _
 					Me.Handle.ToInt32, _
-					lv5.SelectedItems.Item(0).SubItems(1).Text & lv5.SelectedItems.Item(0).SubItems(2).Text, _
+					lv5.SelectedItems.Item(0).SubItems(ciColPath).Text & lv5.SelectedItems.Item(0).SubItems(ciColName).Text, _
 					"", _
 					"C:\", _
 					AppWinStyle.NormalFocus, _
@@ -875,8 +875,8 @@ Partial Public Class frmCheck5
             ' If AddFileToGrid returns Nothing, the next line throws and the empty Catch ends the
             ' call with nothing logged.
             lvItem = AddFileToGrid(sFilePathAndName, True, csIcon_MonitoredFile)
-            sMD5 = lvItem.SubItems(3).Text
-            sSize = lvItem.SubItems(4).Text
+            sMD5 = lvItem.SubItems(ciColMD5).Text
+            sSize = lvItem.SubItems(ciColSize).Text
             ' The size is formatted only when the cell holds a number; any other text is logged as
             ' it stands.
             If IsNumeric(sSize) Then sSize = FileSizeDynamicText(sSize, True)
@@ -990,14 +990,14 @@ Partial Public Class frmCheck5
                 '
                 For Each lvChangedItem In lv5.Items
                     '
-                    If lvChangedItem.SubItems.Item(1).Text & lvChangedItem.SubItems.Item(2).Text = sFilePathAndName Then
+                    If lvChangedItem.SubItems.Item(ciColPath).Text & lvChangedItem.SubItems.Item(ciColName).Text = sFilePathAndName Then
                         '
                         ' We found a match; record its starting time and size
                         '
-                        sMD5Before = lvChangedItem.SubItems(3).Text
+                        sMD5Before = lvChangedItem.SubItems(ciColMD5).Text
                         ' With several matching rows, the before/after values logged are those of
                         ' the last match.
-                        sSizeBefore = lvChangedItem.SubItems(4).Text
+                        sSizeBefore = lvChangedItem.SubItems(ciColSize).Text
                         If IsNumeric(sSizeBefore) Then sSizeBefore = FileSizeDynamicText(sSizeBefore, True)
                         '
                         ' Recompute the file
@@ -1006,8 +1006,8 @@ Partial Public Class frmCheck5
                         '
                         ' Record the ending time and size
                         '
-                        sMD5After = lvChangedItem.SubItems(3).Text
-                        sSizeAfter = lvChangedItem.SubItems(4).Text
+                        sMD5After = lvChangedItem.SubItems(ciColMD5).Text
+                        sSizeAfter = lvChangedItem.SubItems(ciColSize).Text
                         If IsNumeric(sSizeAfter) Then sSizeAfter = FileSizeDynamicText(sSizeAfter, True)
                         '
                         ' Float the recent file to the top of the list for viewing purposes

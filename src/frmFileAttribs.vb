@@ -524,18 +524,17 @@ Public Class frmFileAttribs
 
                             For Each loLVItem As ListViewItem In frmCheck5.lv5.Items
 
-                                ' A row matches when the texts of columns 1 and 2, joined
-                                ' together, equal FullName exactly. Only the first matching row is
+                                ' A row matches when the texts of its path and name columns,
+                                ' joined together, equal FullName exactly. Only the first matching row is
                                 ' considered.
-                                If (loLVItem.SubItems(1).Text & loLVItem.SubItems(2).Text = loItem.FullName) Then
+                                If (loLVItem.SubItems(frmCheck5.ciColPath).Text & loLVItem.SubItems(frmCheck5.ciColName).Text = loItem.FullName) Then
 
                                     ' Rows shown with the MonitoredFile.png image keep their
                                     ' displayed attribute text.
-                                    If loLVItem.ImageKey = "MonitoredFile.png" Then
+                                    If loLVItem.ImageKey = frmCheck5.csIcon_MonitoredFile Then
                                         Exit For
                                     Else
-                                        ' Column 8 holds the attribute text shown for the file.
-                                        loLVItem.SubItems(8).Text = frmCheck5.GetFileAttribs(loItem)
+                                        loLVItem.SubItems(frmCheck5.ciColAttribs).Text = frmCheck5.GetFileAttribs(loItem)
                                         Exit For
                                     End If
                                 End If

@@ -219,7 +219,7 @@ Public Class frmFilenameMaint
         End If
         Try
             'Do you really want to change all the file names?
-            vAns = MsgBox("Save changed file names to actual files on your drive?", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, "Save New File Names?")
+            vAns = MsgBox("Save changed file names to actual files on your drive?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Save New File Names?")
             If vAns = MsgBoxResult.Cancel Then
                 Exit Sub
             ElseIf vAns = vbNo Then
@@ -237,27 +237,27 @@ Public Class frmFilenameMaint
             ' Each file is tried on its own; a failure is counted and the loop carries on with the
             ' next row.
             For Each liEachFinalItem As ListViewItem In lvFinal.Items 'loop through final list view items
-                ' The source is the on-disk name from hidden column 4. The path text is joined
+                ' The source is the on-disk name from hidden column ciRevert_MainForm. The path text is joined
                 ' with no separator, so it must already end with one.
-                Dim sFromFile As String = liEachFinalItem.SubItems(1).Text & lvHidden.Items.Item(liEachFinalItem.Index).SubItems(4).Text 'store original file name
-                Dim sToFile As String = liEachFinalItem.SubItems(1).Text & liEachFinalItem.SubItems(2).Text 'store new file name
+                Dim sFromFile As String = liEachFinalItem.SubItems(ciCol_FilePath).Text & lvHidden.Items.Item(liEachFinalItem.Index).SubItems(ciRevert_MainForm).Text 'store original file name
+                Dim sToFile As String = liEachFinalItem.SubItems(ciCol_FilePath).Text & liEachFinalItem.SubItems(ciCol_FileName).Text 'store new file name
                 Try
                     ' A missing source file only shows a message and is not counted in iCount.
                     If System.IO.File.Exists(sFromFile) Then 'if the file is still there go for it, rename it
                         System.IO.File.Move(sFromFile, sToFile)
                         liEachFinalItem.ImageKey = "Flag_greenHS.png"
-                        liEachFinalItem.SubItems(0).Text = csIconSpacePad & "Flag_greenHS.png"
+                        liEachFinalItem.SubItems(ciCol_Icon).Text = csIconSpacePad & "Flag_greenHS.png"
                         'rename it in the explorer list too
                         If mbFilesFromLVGrid Then
                             ' Matches on path plus name. The first match ends the search either
                             ' way: GoTo after updating the row, or Exit For when the row has the
                             ' MonitoredFile.png key, which leaves that row's name as it was.
                             For Each liExpItem As ListViewItem In frmCheck5.lv5.Items 'loop through explorer list view items
-                                If liExpItem.SubItems(1).Text & liExpItem.SubItems(2).Text = sFromFile Then
-                                    If liExpItem.ImageKey = "MonitoredFile.png" Then 'no no - never rename our storage files
+                                If liExpItem.SubItems(frmCheck5.ciColPath).Text & liExpItem.SubItems(frmCheck5.ciColName).Text = sFromFile Then
+                                    If liExpItem.ImageKey = frmCheck5.csIcon_MonitoredFile Then 'no no - never rename our storage files
                                         Exit For 'don't take another item
                                     Else
-                                        liExpItem.SubItems(2).Text = liEachFinalItem.SubItems(2).Text  'rename it here in the explorer
+                                        liExpItem.SubItems(frmCheck5.ciColName).Text = liEachFinalItem.SubItems(ciCol_FileName).Text  'rename it here in the explorer
                                         GoTo NextFinalFile
                                     End If
                                 End If
@@ -266,12 +266,12 @@ Public Class frmFilenameMaint
 NextFinalFile:
                         ' All five revert columns take the new state, so undo cannot step back
                         ' past a committed rename, and the next rename reads this name from column
-                        ' 4 as its source.
-                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(0).Text = liEachFinalItem.SubItems(0).Text 'revert preview icon
-                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(1).Text = liEachFinalItem.SubItems(2).Text 'revert preview
-                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(2).Text = liEachFinalItem.SubItems(0).Text 'revert final icon
-                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(3).Text = liEachFinalItem.SubItems(2).Text 'revert final
-                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(4).Text = liEachFinalItem.SubItems(2).Text 'revert mainform
+                        ' ciRevert_MainForm as its source.
+                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(ciRevert_PrevIcon).Text = liEachFinalItem.SubItems(ciCol_Icon).Text 'revert preview icon
+                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(ciRevert_Preview).Text = liEachFinalItem.SubItems(ciCol_FileName).Text 'revert preview
+                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(ciRevert_FinalIcon).Text = liEachFinalItem.SubItems(ciCol_Icon).Text 'revert final icon
+                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(ciRevert_Final).Text = liEachFinalItem.SubItems(ciCol_FileName).Text 'revert final
+                        lvHidden.Items.Item(liEachFinalItem.Index).SubItems(ciRevert_MainForm).Text = liEachFinalItem.SubItems(ciCol_FileName).Text 'revert mainform
                     Else
                         MsgBox("File '" & sFromFile & "' has been removed since you loaded it into this editor.", MsgBoxStyle.Information, "File No Longer Exists")
                     End If
@@ -317,9 +317,9 @@ NextFinalFile:
             ' whatever an earlier step stored for them. Each row keeps only one step back.
             For Each lvi As ListViewItem In lvHidden.Items
                 ' Icon text is the pad plus the key, so Trim yields the image key.
-                lvPreview.Items.Item(lvi.Index).ImageKey = lvi.SubItems(0).Text.Trim
-                lvPreview.Items.Item(lvi.Index).SubItems(0).Text = lvi.SubItems(0).Text
-                lvPreview.Items.Item(lvi.Index).SubItems(2).Text = lvi.SubItems(1).Text
+                lvPreview.Items.Item(lvi.Index).ImageKey = lvi.SubItems(ciRevert_PrevIcon).Text.Trim
+                lvPreview.Items.Item(lvi.Index).SubItems(ciCol_Icon).Text = lvi.SubItems(ciRevert_PrevIcon).Text
+                lvPreview.Items.Item(lvi.Index).SubItems(ciCol_FileName).Text = lvi.SubItems(ciRevert_Preview).Text
             Next
         Catch ex As Exception
         End Try
@@ -327,11 +327,11 @@ NextFinalFile:
 
     Private Sub btnUndoFinal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUndoFinal.Click
         Try
-            ' Same rule as preview undo, but reads the final revert columns 2 and 3.
+            ' Same rule as preview undo, but reads the final revert columns.
             For Each lvi As ListViewItem In lvHidden.Items
-                lvFinal.Items.Item(lvi.Index).ImageKey = lvi.SubItems(2).Text.Trim
-                lvFinal.Items.Item(lvi.Index).SubItems(0).Text = lvi.SubItems(2).Text
-                lvFinal.Items.Item(lvi.Index).SubItems(2).Text = lvi.SubItems(3).Text
+                lvFinal.Items.Item(lvi.Index).ImageKey = lvi.SubItems(ciRevert_FinalIcon).Text.Trim
+                lvFinal.Items.Item(lvi.Index).SubItems(ciCol_Icon).Text = lvi.SubItems(ciRevert_FinalIcon).Text
+                lvFinal.Items.Item(lvi.Index).SubItems(ciCol_FileName).Text = lvi.SubItems(ciRevert_Final).Text
             Next
         Catch ex As Exception
         End Try
@@ -360,26 +360,26 @@ NextFinalFile:
                 sFileName = FileNameFromPathAndName(asFilePathAndName(ii))
                 ' Add(text, imageKey): the shown text is the pad plus the key, the form undo later
                 ' trims back to a key.
-                liItem = lvPreview.Items.Add("    " & "Flag_blueHS.png", "Flag_blueHS.png") 'the first word - the ID for the small icon, the second word - the ID for the big icon
+                liItem = lvPreview.Items.Add(csIconSpacePad & "Flag_blueHS.png", "Flag_blueHS.png") 'the first word - the ID for the small icon, the second word - the ID for the big icon
                 For iiSub = 1 To lvPreview.Columns.Count - 1
                     liItem.SubItems.Add("")
                 Next
                 liItem.SubItems(ciCol_FilePath).Text = sFilePath
                 liItem.SubItems(ciCol_FileName).Text = sFileName
 
-                liItem = lvFinal.Items.Add("    " & "Flag_blueHS.png", "Flag_blueHS.png") 'the first word - the ID for the small icon, the second word - the ID for the big icon
+                liItem = lvFinal.Items.Add(csIconSpacePad & "Flag_blueHS.png", "Flag_blueHS.png") 'the first word - the ID for the small icon, the second word - the ID for the big icon
                 For iiSubF = 1 To lvFinal.Columns.Count - 1
                     liItem.SubItems.Add("")
                 Next
-                liItem.SubItems(1).Text = sFilePath
-                liItem.SubItems(2).Text = sFileName
+                liItem.SubItems(ciCol_FilePath).Text = sFilePath
+                liItem.SubItems(ciCol_FileName).Text = sFileName
 
                 liItem = lvHidden.Items.Add("")
                 For iiSubH = 1 To lvHidden.Columns.Count - 1
                     liItem.SubItems.Add("")
                 Next
                 liItem.SubItems(ciRevert_PrevIcon).Text = csIconSpacePad & "Flag_blueHS.png"
-                liItem.SubItems(1).Text = sFileName
+                liItem.SubItems(ciRevert_Preview).Text = sFileName
                 liItem.SubItems(ciRevert_FinalIcon).Text = csIconSpacePad & "Flag_blueHS.png"
                 liItem.SubItems(ciRevert_Final).Text = sFileName
                 liItem.SubItems(ciRevert_MainForm).Text = sFileName
@@ -399,13 +399,13 @@ NextFinalFile:
             For Each lvi As ListViewItem In lvFinal.Items
                 If bOverrideWithBlueFlag Then
                     lvPreview.Items.Item(lvi.Index).ImageKey = "Flag_blueHS.png"
-                    lvPreview.Items.Item(lvi.Index).SubItems(0).Text = csIconSpacePad & "Flag_blueHS.png"
+                    lvPreview.Items.Item(lvi.Index).SubItems(ciCol_Icon).Text = csIconSpacePad & "Flag_blueHS.png"
                 Else
                     lvPreview.Items.Item(lvi.Index).ImageKey = lvi.ImageKey
-                    lvPreview.Items.Item(lvi.Index).SubItems(0).Text = lvi.SubItems(0).Text
+                    lvPreview.Items.Item(lvi.Index).SubItems(ciCol_Icon).Text = lvi.SubItems(ciCol_Icon).Text
                 End If
-                lvPreview.Items.Item(lvi.Index).SubItems(1).Text = lvi.SubItems(1).Text
-                lvPreview.Items.Item(lvi.Index).SubItems(2).Text = lvi.SubItems(2).Text
+                lvPreview.Items.Item(lvi.Index).SubItems(ciCol_FilePath).Text = lvi.SubItems(ciCol_FilePath).Text
+                lvPreview.Items.Item(lvi.Index).SubItems(ciCol_FileName).Text = lvi.SubItems(ciCol_FileName).Text
             Next
         Catch ex As Exception
             MsgBox("An error occurred while performing this action:" & vbCrLf & "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Error Performing Action")
@@ -417,28 +417,28 @@ NextFinalFile:
             Dim iDotPosition As Integer = -1
             Dim sOrig As String
             For Each liEachItem As ListViewItem In lvFiles.Items
-                sOrig = liEachItem.SubItems(2).Text
+                sOrig = liEachItem.SubItems(ciCol_FileName).Text
                 ' The length test counts the extension too. Names shorter than iChars are left
                 ' alone and not flagged.
-                If Len(liEachItem.SubItems(2).Text) >= iChars Then 'we can do this,
+                If Len(liEachItem.SubItems(ciCol_FileName).Text) >= iChars Then 'we can do this,
                     If bFirst Then 'taking off a few characters from the beginning
                         ' Counts from the start of the whole name: "abcdef.txt" with 2 and "X"
                         ' gives "Xcdef.txt".
-                        liEachItem.SubItems(2).Text = sReplaceWith & Mid(liEachItem.SubItems(2).Text, iChars + 1)
+                        liEachItem.SubItems(ciCol_FileName).Text = sReplaceWith & Mid(liEachItem.SubItems(ciCol_FileName).Text, iChars + 1)
                     Else 'taking chars off the end but don't mess up the extension
-                        iDotPosition = InStrRev(liEachItem.SubItems(2).Text, ".") 'check for last dot position in file name
+                        iDotPosition = InStrRev(liEachItem.SubItems(ciCol_FileName).Text, ".") 'check for last dot position in file name
                         If iDotPosition = 0 Then 'it has no dots in it
-                            liEachItem.SubItems(2).Text = Mid(liEachItem.SubItems(2).Text, 1, Len(liEachItem.SubItems(2).Text) - iChars) & sReplaceWith
+                            liEachItem.SubItems(ciCol_FileName).Text = Mid(liEachItem.SubItems(ciCol_FileName).Text, 1, Len(liEachItem.SubItems(ciCol_FileName).Text) - iChars) & sReplaceWith
                         Else 'it has at least one dot in it so we'll replace before the last dot
                             ' Keeps the text before the removed part and re-adds everything from
                             ' the last dot. For "abcdef.txt" with 2 and "X": length 10, dot at 7,
                             ' 10 - 4 - 2 = 4 characters kept, giving "abcdX.txt".
-                            liEachItem.SubItems(2).Text = Mid(liEachItem.SubItems(2).Text, 1, Len(liEachItem.SubItems(2).Text) - (Len(liEachItem.SubItems(2).Text) - iDotPosition + 1) - iChars) & sReplaceWith & _
-                                        Mid(liEachItem.SubItems(2).Text, iDotPosition)
+                            liEachItem.SubItems(ciCol_FileName).Text = Mid(liEachItem.SubItems(ciCol_FileName).Text, 1, Len(liEachItem.SubItems(ciCol_FileName).Text) - (Len(liEachItem.SubItems(ciCol_FileName).Text) - iDotPosition + 1) - iChars) & sReplaceWith & _
+                                        Mid(liEachItem.SubItems(ciCol_FileName).Text, iDotPosition)
                         End If
                     End If
                     ' Unchanged names stay unflagged and keep their earlier revert entry.
-                    If sOrig <> liEachItem.SubItems(2).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
+                    If sOrig <> liEachItem.SubItems(ciCol_FileName).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
                 End If
             Next
         Catch ex As Exception
@@ -450,13 +450,13 @@ NextFinalFile:
         Try
             Dim sOrig As String
             For Each liEachItem As ListViewItem In lvFiles.Items
-                sOrig = liEachItem.SubItems(2).Text
+                sOrig = liEachItem.SubItems(ciCol_FileName).Text
                 ' This test ignores case, but Replace$ here matches case exactly. When the only
                 ' match differs in case the name comes out the same, and the sOrig check leaves
                 ' the row unflagged.
-                If InStr(liEachItem.SubItems(2).Text, sFind, CompareMethod.Text) > 0 Then
-                    liEachItem.SubItems(2).Text = Replace$(liEachItem.SubItems(2).Text, sFind, sReplace)
-                    If sOrig <> liEachItem.SubItems(2).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
+                If InStr(liEachItem.SubItems(ciCol_FileName).Text, sFind, CompareMethod.Text) > 0 Then
+                    liEachItem.SubItems(ciCol_FileName).Text = Replace$(liEachItem.SubItems(ciCol_FileName).Text, sFind, sReplace)
+                    If sOrig <> liEachItem.SubItems(ciCol_FileName).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
                 End If
             Next
         Catch ex As Exception
@@ -468,13 +468,13 @@ NextFinalFile:
         Try
             Dim sOrig As String
             For Each liEachItem As ListViewItem In lvFiles.Items
-                sOrig = liEachItem.SubItems(2).Text
-                If InStr(FileExtension(liEachItem.SubItems(2).Text), sFind, CompareMethod.Text) > 0 Then
+                sOrig = liEachItem.SubItems(ciCol_FileName).Text
+                If InStr(FileExtension(liEachItem.SubItems(ciCol_FileName).Text), sFind, CompareMethod.Text) > 0 Then
                     ' Replace$(sFind, sFind, sReplace) is always sReplace, so the whole extension
                     ' is swapped even on a partial match such as "jp" inside "jpeg". An empty
                     ' sReplace leaves the name ending in a dot.
-                    liEachItem.SubItems(2).Text = FileWithoutExtension(liEachItem.SubItems(2).Text) & "." & Replace$(sFind, sFind, sReplace)
-                    If sOrig <> liEachItem.SubItems(2).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
+                    liEachItem.SubItems(ciCol_FileName).Text = FileWithoutExtension(liEachItem.SubItems(ciCol_FileName).Text) & "." & Replace$(sFind, sFind, sReplace)
+                    If sOrig <> liEachItem.SubItems(ciCol_FileName).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
                 End If
             Next
         Catch ex As Exception
@@ -487,12 +487,12 @@ NextFinalFile:
             Dim iEnumAt As Integer = iStartEnumAt
             Dim sOrig As String 'string to hold the lvfiles original file name - we'll only change names that need changing
             For Each liEachItem As ListViewItem In lvfiles.Items
-                sOrig = liEachItem.SubItems(2).Text
+                sOrig = liEachItem.SubItems(ciCol_FileName).Text
                 ' With prefix "img_", start 1, no suffix and preserve off, the third row becomes
                 ' img_3 followed by its original extension. With preserve on, the old base name
                 ' sits between the prefix and the number.
-                liEachItem.SubItems(2).Text = (sPrefix & IIf(bPreserveOrigFilename, FileWithoutExtension(sOrig), "").ToString & iEnumAt.ToString & sSuffix & FileExtension(sOrig))
-                If sOrig <> liEachItem.SubItems(2).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
+                liEachItem.SubItems(ciCol_FileName).Text = (sPrefix & IIf(bPreserveOrigFilename, FileWithoutExtension(sOrig), "").ToString & iEnumAt.ToString & sSuffix & FileExtension(sOrig))
+                If sOrig <> liEachItem.SubItems(ciCol_FileName).Text Then Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
                 ' The counter advances for every row, so numbers follow list order even when a
                 ' name comes out unchanged.
                 iEnumAt += 1
@@ -510,8 +510,8 @@ NextFinalFile:
             Dim sNewFileName As String
             Dim sOrig As String
             For Each liEachItem As ListViewItem In lvFiles.Items
-                sOrig = liEachItem.SubItems(2).Text
-                sExtension = FileExtension(liEachItem.SubItems(2).Text)
+                sOrig = liEachItem.SubItems(ciCol_FileName).Text
+                sExtension = FileExtension(liEachItem.SubItems(ciCol_FileName).Text)
                 ' The chosen length includes the extension: 14 with a 4-character extension leaves
                 ' 10 generated characters.
                 iFilenamesLengthLessExtension = iFileNameLength - sExtension.Length
@@ -522,7 +522,7 @@ NextFinalFile:
                 Do While sNewFileName = "" Or FileNameIsInList(lvFiles, sNewFileName)
                     sNewFileName = cRandomLetterGenerator.Generate & sExtension
                 Loop
-                liEachItem.SubItems(2).Text = sNewFileName
+                liEachItem.SubItems(ciCol_FileName).Text = sNewFileName
                 ' Called for every row, even if the new name equals the old one.
                 Call ApplyChanges(liEachItem, sOrig, bActingOnFinalData)
             Next
@@ -534,20 +534,19 @@ NextFinalFile:
     ''' <summary>
     ''' Saves the row's name and icon from before the edit into the revert columns of whichever list
     ''' is being edited, then flags the row red. The save must come first, because setting the flag
-    ''' overwrites column 0, the icon text being saved. Preview edits never set mbDataChanged.
+    ''' overwrites the icon column, the icon text being saved. Preview edits never set mbDataChanged.
     ''' </summary>
     Private Sub ApplyChanges(ByRef liItem As ListViewItem, ByVal sOrig As String, ByRef bActingOnFinalData As Boolean)
         Try
             If bActingOnFinalData Then
-                lvHidden.Items.Item(liItem.Index).SubItems(ciRevert_FinalIcon).Text = liItem.SubItems(0).Text 'duplicate new name (with coincides with original lvFiles item
+                lvHidden.Items.Item(liItem.Index).SubItems(ciRevert_FinalIcon).Text = liItem.SubItems(ciCol_Icon).Text 'duplicate new name (with coincides with original lvFiles item
                 lvHidden.Items.Item(liItem.Index).SubItems(ciRevert_Final).Text = sOrig 'but renames to original name
             Else
-                lvHidden.Items.Item(liItem.Index).SubItems(ciRevert_PrevIcon).Text = liItem.SubItems(0).Text 'duplicate new name (with coincides with original lvFiles item
+                lvHidden.Items.Item(liItem.Index).SubItems(ciRevert_PrevIcon).Text = liItem.SubItems(ciCol_Icon).Text 'duplicate new name (with coincides with original lvFiles item
                 lvHidden.Items.Item(liItem.Index).SubItems(ciRevert_Preview).Text = sOrig 'but renames to original name
             End If
             liItem.ImageKey = "Flag_redHS.png"
-            ' ciRevert_PrevIcon is 0, which is also the icon column of the edited list.
-            liItem.SubItems(ciRevert_PrevIcon).Text = csIconSpacePad & "Flag_redHS.png"
+            liItem.SubItems(ciCol_Icon).Text = csIconSpacePad & "Flag_redHS.png"
             If bActingOnFinalData Then mbDataChanged = True 'set data changed yes if they've done anything that matters
         Catch ex As Exception
         End Try
@@ -563,7 +562,7 @@ NextFinalFile:
         Try
             If sFileName <> "" Then
                 For Each liEachItem As ListViewItem In lvFiles.Items
-                    If liEachItem.SubItems(2).Text = sFileName Then
+                    If liEachItem.SubItems(ciCol_FileName).Text = sFileName Then
                         bResp = True
                         Exit For
                     End If
