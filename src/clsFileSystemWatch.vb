@@ -5,8 +5,8 @@
 ''' </summary>
 Class clsFileSystemWatch
 
-    Friend WithEvents oFSW As System.IO.FileSystemWatcher
-    Friend WithEvents lstFSW As New List(Of System.IO.FileSystemWatcher)
+    Friend oFSW As System.IO.FileSystemWatcher
+    Friend lstFSW As New List(Of System.IO.FileSystemWatcher)
 
     Friend Event FileCreated(ByVal sFullPath As String)
     Friend Event FileDeleted(ByVal sFilePath As String)

@@ -76,16 +76,16 @@ Friend Class clsPrgmUpdate
 				GoTo UpdateCheckError
 			Else
 				If UBound(sProgUpdateArr) = 0 Then
-					sLatestProgVersion = CStr(sProgUpdateArr(0))
+					sLatestProgVersion = sProgUpdateArr(0)
 				ElseIf UBound(sProgUpdateArr) = 1 Then
-					sLatestProgVersion = CStr(sProgUpdateArr(0))
-					sProgVersionUpdateURL = CStr(sProgUpdateArr(1))
+					sLatestProgVersion = sProgUpdateArr(0)
+					sProgVersionUpdateURL = sProgUpdateArr(1)
 				ElseIf UBound(sProgUpdateArr) = 2 Then
 					' Trimming happens only here. In the one- and two-part cases the values are
 					' used as read.
-					sLatestProgVersion = CStr(sProgUpdateArr(0)).Trim
-					sProgVersionUpdateURL = CStr(sProgUpdateArr(1)).Trim
-					sProgVersionUpdateNotes = CStr(sProgUpdateArr(2)).Trim
+					sLatestProgVersion = sProgUpdateArr(0).Trim
+					sProgVersionUpdateURL = sProgUpdateArr(1).Trim
+					sProgVersionUpdateNotes = sProgUpdateArr(2).Trim
 				End If
 
 				' With an empty first line nothing is shown and the result stays False.
@@ -341,9 +341,7 @@ exits:
 		Try
 			If IsWebAddress(sUrl) Then
 				Using client As New System.Net.WebClient()
-					Dim sStuff As String
-					sStuff = client.DownloadString(sUrl)
-					sFileText = sStuff
+					sFileText = client.DownloadString(sUrl)
 				End Using
 			End If
 		Catch ex As Exception

@@ -355,7 +355,6 @@ DeleteKeyError:
         ' GetApplicationKey clears sTmp, so this initial value is never returned. The default
         ' comes back only through Return lDefault.
         Dim sTmp As String = lDefault
-        Dim iTmp As Integer
         '
         If GetApplicationKey( _
                                     HKEY_CURRENT_USER, _
@@ -364,8 +363,7 @@ DeleteKeyError:
             ' A missing or non-numeric value falls back to the default. IsNumeric accepts
             ' decimals, and CInt rounds them, so "12.6" becomes 13.
             If IsNumeric(sTmp) Then
-                iTmp = CInt(sTmp)
-                Return iTmp
+                Return CInt(sTmp)
             Else
                 Return lDefault
             End If
@@ -378,7 +376,6 @@ DeleteKeyError:
         'Reads Form corrdinate
         On Error Resume Next
         Dim sTmp As String = lDefault
-        Dim iTmp As Integer
         '
         If GetApplicationKey( _
                                     HKEY_CURRENT_USER, _
@@ -386,8 +383,7 @@ DeleteKeyError:
                                     sFormName & "-Left", _
                                     sTmp) = True Then
             If IsNumeric(sTmp) Then
-                iTmp = CInt(sTmp)
-                Return iTmp
+                Return CInt(sTmp)
             Else
                 Return lDefault
             End If
@@ -400,7 +396,6 @@ DeleteKeyError:
         'Reads Form corrdinate
         On Error Resume Next
         Dim sTmp As String = lDefault
-        Dim iTmp As Integer
         '
         If GetApplicationKey( _
                                     HKEY_CURRENT_USER, _
@@ -408,8 +403,7 @@ DeleteKeyError:
                                     sFormName & "-Height", _
                                     sTmp) = True Then
             If IsNumeric(sTmp) Then
-                iTmp = CInt(sTmp)
-                Return iTmp
+                Return CInt(sTmp)
             Else
                 Return lDefault
             End If
@@ -422,7 +416,6 @@ DeleteKeyError:
         'Reads Form corrdinate
         On Error Resume Next
         Dim sTmp As String = lDefault
-        Dim iTmp As Integer
         '
         If GetApplicationKey( _
                                     HKEY_CURRENT_USER, _
@@ -430,8 +423,7 @@ DeleteKeyError:
                                     sFormName & "-Width", _
                                     sTmp) = True Then
             If IsNumeric(sTmp) Then
-                iTmp = CInt(sTmp)
-                Return iTmp
+                Return CInt(sTmp)
             Else
                 Return lDefault
             End If
@@ -528,8 +520,8 @@ DeleteKeyError:
         If iLeft < 0 Then iLeft = 0
         If iTop < 0 Then iTop = 0
         'Is It Past Maximum Ranges?
-        If iLeft > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width Then iLeft = CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) - 200
-        If iTop > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height Then iTop = CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) - 200
+        If iLeft > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width Then iLeft = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - 200
+        If iTop > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height Then iTop = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - 200
         ' Position is applied before size, and a position that is clamped or restored is still set
         ' even when no size is stored.
         frmCurrForm.Top = iTop
@@ -539,8 +531,8 @@ DeleteKeyError:
         If frmCurrForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable Or frmCurrForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow Then
             iWidth = GetFormPositionWidth(frmCurrForm.Name, frmCurrForm.Width)
             iHeight = GetFormPositionHeight(frmCurrForm.Name, frmCurrForm.Height)
-            If iWidth > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width Then iWidth = CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) - 200
-            If iHeight > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height Then iHeight = CInt(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height) - 200
+            If iWidth > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width Then iWidth = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width - 200
+            If iHeight > System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height Then iHeight = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - 200
             ' A stored size can only enlarge the form. A smaller stored width or height leaves the
             ' current size in place.
             If iWidth > frmCurrForm.Width Then frmCurrForm.Width = iWidth

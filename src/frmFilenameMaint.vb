@@ -85,7 +85,7 @@ Public Class frmFilenameMaint
         ' AlterExtToLV inserts its own dot, so a dot typed here would end up doubled.
         Try 'if user enters dots, strip them out for them
             If txtExtFrom.Text <> "" Then
-                txtExtFrom.Text = Replace$(txtExtFrom.Text, ".", "").ToString.Trim
+                txtExtFrom.Text = Replace$(txtExtFrom.Text, ".", "").Trim
             End If
         Catch ex As Exception
         End Try
@@ -95,7 +95,7 @@ Public Class frmFilenameMaint
         ' AlterExtToLV inserts its own dot, so a dot typed here would end up doubled.
         Try 'if user enters dots, strip them out for them
             If txtExtTo.Text <> "" Then
-                txtExtTo.Text = Replace$(txtExtTo.Text, ".", "").ToString.Trim
+                txtExtTo.Text = Replace$(txtExtTo.Text, ".", "").Trim
             End If
         Catch ex As Exception
         End Try

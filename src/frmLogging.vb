@@ -52,7 +52,7 @@ Public Class frmLogging
             End If
 
         Catch ex As Exception
-            MsgBox("An error occurred while performing this action:" & Chr(13) & Chr(10) & _
+            MsgBox("An error occurred while performing this action:" & vbCrLf & _
                "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Error Performing Action")
             Try
                 If Not rStream Is Nothing Then rStream.Close()
@@ -89,9 +89,9 @@ Public Class frmLogging
             Dim sbLogEntry As New StringBuilder
 
             sbLogEntry.Append(rtbLog.Text)
-            If rtbLog.Text <> "" Then sbLogEntry.Append("" & Chr(13) & Chr(10))
+            If rtbLog.Text <> "" Then sbLogEntry.Append(vbCrLf)
             sbLogEntry.Append(sNewLogText)
-            sbLogEntry.Append("" & Chr(13) & Chr(10))
+            sbLogEntry.Append(vbCrLf)
             rtbLog.Text = sbLogEntry.ToString
 
             'SELECT THE TEXT OF THE RichTextBox AND THEN SCROLL DOWN
@@ -140,7 +140,7 @@ Public Class frmLogging
             fsWrite.WriteLine(Now.ToString)
 
             'Save to log form
-            sNewLogEntryText = Now.ToString & "" & Chr(13) & Chr(10)
+            sNewLogEntryText = Now.ToString & vbCrLf
             Select Case EventType
                 Case enFileEventType.Create
                     fsWrite.Write(EventType.ToString & ": ")
@@ -148,8 +148,8 @@ Public Class frmLogging
                     fsWrite.WriteLine("MD5: " & sFileMD5)
                     fsWrite.WriteLine("FS: " & sFileSize)
 
-                    sNewLogEntryText = sNewLogEntryText & EventType.ToString & ": " & sEventFilePathAndName & "" & Chr(13) & Chr(10) & _
-                        "MD5: " & sFileMD5 & "" & Chr(13) & Chr(10) & "FS: " & sFileSize
+                    sNewLogEntryText = sNewLogEntryText & EventType.ToString & ": " & sEventFilePathAndName & vbCrLf & _
+                        "MD5: " & sFileMD5 & vbCrLf & "FS: " & sFileSize
                 Case enFileEventType.Change
                     fsWrite.Write(EventType.ToString & ": ")
                     fsWrite.WriteLine(sEventFilePathAndName)
@@ -158,9 +158,9 @@ Public Class frmLogging
                     fsWrite.WriteLine("Old FS: " & sFileSize)
                     fsWrite.WriteLine("New FS: " & sFileSizeOnChange)
                     sNewLogEntryText = sNewLogEntryText & EventType.ToString & ": " & sEventFilePathAndName & _
-                        "" & Chr(13) & Chr(10) & "Old MD5: " & sFileMD5 & "" & Chr(13) & Chr(10) & _
-                        "New MD5: " & sFileMD5OnChange & "" & Chr(13) & Chr(10) & "Old FS: " & _
-                        sFileSize & "" & Chr(13) & Chr(10) & "New FS: " & sFileSizeOnChange
+                        vbCrLf & "Old MD5: " & sFileMD5 & vbCrLf & _
+                        "New MD5: " & sFileMD5OnChange & vbCrLf & "Old FS: " & _
+                        sFileSize & vbCrLf & "New FS: " & sFileSizeOnChange
 
                 Case enFileEventType.Rename
                     ' Rename puts the type alone on its line because both the old and new paths
@@ -170,17 +170,17 @@ Public Class frmLogging
                     fsWrite.WriteLine("New: " & sPathAndNameOnRename)
                     fsWrite.WriteLine("MD5: " & sFileMD5)
                     fsWrite.WriteLine("FS: " & sFileSize)
-                    sNewLogEntryText = sNewLogEntryText & EventType.ToString & "" & Chr(13) & Chr(10) & _
-                        "Old: " & sEventFilePathAndName & "" & Chr(13) & Chr(10) & "New: " & _
-                        sPathAndNameOnRename & "" & Chr(13) & Chr(10) & "MD5: " & sFileMD5 & _
-                        "" & Chr(13) & Chr(10) & "FS: " & sFileSize
+                    sNewLogEntryText = sNewLogEntryText & EventType.ToString & vbCrLf & _
+                        "Old: " & sEventFilePathAndName & vbCrLf & "New: " & _
+                        sPathAndNameOnRename & vbCrLf & "MD5: " & sFileMD5 & _
+                        vbCrLf & "FS: " & sFileSize
                 Case enFileEventType.Delete
                     fsWrite.Write(EventType.ToString & ": ")
                     fsWrite.WriteLine(sEventFilePathAndName)
                     fsWrite.WriteLine("MD5: " & sFileMD5)
                     fsWrite.WriteLine("FS: " & sFileSize)
-                    sNewLogEntryText = sNewLogEntryText & EventType.ToString & ": " & sEventFilePathAndName & "" & Chr(13) & Chr(10) & _
-                        "MD5: " & sFileMD5 & "" & Chr(13) & Chr(10) & "FS: " & sFileSize
+                    sNewLogEntryText = sNewLogEntryText & EventType.ToString & ": " & sEventFilePathAndName & vbCrLf & _
+                        "MD5: " & sFileMD5 & vbCrLf & "FS: " & sFileSize
 
             End Select
             ' This blank line separates entries in the file.
@@ -193,7 +193,7 @@ Public Class frmLogging
             FStream = Nothing
 
         Catch ex As Exception
-            MsgBox("An error occurred while creating a file event log entry:" & Chr(13) & Chr(10) & _
+            MsgBox("An error occurred while creating a file event log entry:" & vbCrLf & _
                    "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Error Creating Log Entry")
             Try
                 If Not FStream Is Nothing Then FStream.Close()
@@ -218,7 +218,7 @@ Public Class frmLogging
                 Return
             End If
 
-            If MsgBox("Are you sure you want to permanently clear all file event log entries?  " & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
+            If MsgBox("Are you sure you want to permanently clear all file event log entries?  " & vbCrLf & vbCrLf & _
                       "Warning: This action is permanent and can not be undone.", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, _
                       "Permanently Delete Log?") <> MsgBoxResult.Yes Then
 
@@ -230,7 +230,7 @@ Public Class frmLogging
             rtbLog.Text = ""
 
         Catch ex As Exception
-            MsgBox("An error occurred while attempting to delete the file event log:" & Chr(13) & Chr(10) & _
+            MsgBox("An error occurred while attempting to delete the file event log:" & vbCrLf & _
                    "Description: " & ex.Message, MsgBoxStyle.Exclamation, "Problem Clearing Log")
         End Try
     End Sub

@@ -317,7 +317,7 @@ Module modFileIOUtils
 		' essentially, if no error occured the return string will have a starting posistion for that last slah with the slahs being coutned from the back of the string (or less)
 		'OR just have a zero
 		
-		sPath = Replace(sPath, "/", "\").ToString.Trim
+		sPath = Replace(sPath, "/", "\").Trim
 		iFoundPos = InStr(1, StrReverse(sPath), "\")
 		' A path ending in a separator finds it at position 1 of the reversed string. Searching
 		' again from 2 skips it, so "C:\Dir1\Dir2\" gives "C:\Dir1", or "C:\Dir1\" when

@@ -19,14 +19,14 @@ Module modMousePointerStack
 	Friend Sub Cursor_ShowHourglass(ByRef oCallingForm As System.Windows.Forms.Form)
 		On Error Resume Next
 		_iMouseCursorStack = _iMouseCursorStack + 1
-		ReDim Preserve _aenPreviousCursors(CInt(_iMouseCursorStack))
+		ReDim Preserve _aenPreviousCursors(_iMouseCursorStack)
 		_aenPreviousCursors(_iMouseCursorStack) = enMousePtrs.vbHourglass
 		oCallingForm.Cursor = System.Windows.Forms.Cursors.WaitCursor
 	End Sub
 	Friend Sub Cursor_ShowArrowHourglass(ByRef oCallingForm As System.Windows.Forms.Form)
 		On Error Resume Next
 		_iMouseCursorStack = _iMouseCursorStack + 1
-		ReDim Preserve _aenPreviousCursors(CInt(_iMouseCursorStack))
+		ReDim Preserve _aenPreviousCursors(_iMouseCursorStack)
 		_aenPreviousCursors(_iMouseCursorStack) = enMousePtrs.vbArrowHourglass
 		oCallingForm.Cursor = System.Windows.Forms.Cursors.AppStarting
 	End Sub
@@ -44,7 +44,7 @@ Module modMousePointerStack
 		If _iMouseCursorStack < 0 Then
 			_iMouseCursorStack = 0
 		Else
-			ReDim Preserve _aenPreviousCursors(CInt(_iMouseCursorStack))
+			ReDim Preserve _aenPreviousCursors(_iMouseCursorStack)
 		End If
 		oCallingForm.Cursor = MousePointerFromEnum(_aenPreviousCursors(_iMouseCursorStack))
 	End Sub
