@@ -1,10 +1,6 @@
 Partial Public Class frmCheck5
     Inherits System.Windows.Forms.Form
 
-#Region "Declarations"
-
-#End Region
-
 #Region "Form events"
 
     Private Sub frmCheck5_Load _

@@ -3,20 +3,6 @@ Imports Microsoft.Win32
 
 Partial Public Class frmCheck5
 	Inherits System.Windows.Forms.Form
-	'
-	' Grid status constants
-	'
-
-	' File System Watcher variables
-	'
-	' Application state variables
-	'
-	'
-	' Grid
-	'
-	'
-	' Logging menu
-	'
 
 	Private Sub mnuLogging_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLogging.Click
 		'
