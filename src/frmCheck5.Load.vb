@@ -24,7 +24,7 @@ Partial Public Class frmCheck5
 
             oSettings.RegRecallFormDimensions(Me)
 
-            SS_Grid.Text = "Grid items: 0"
+            SS_Grid.Text = csStat_Grid & "0"
             SS_Operation.Text = csStat_Ready
             ' Same three-part format as the settings version, so both show the same number.
             SS_Version.Text = "Version " _

@@ -113,9 +113,6 @@ Public Class frmFileAttribs
             Dim liDeviceFileCount As Int32 = 0
             Dim liNonDeviceFileCount As Int32 = 0
 
-            Dim lsFilePath As String
-            Dim lsFileName As String
-
             loFileInfo.Clear()
 
             ' The boxes are not ThreeState, so Indeterminate only comes from this method. A user
@@ -128,9 +125,6 @@ Public Class frmFileAttribs
             ' which leaves all boxes Checked. A Nothing array throws on UBound and is reported by
             ' the Catch below.
             For i As Int32 = 0 To UBound(asFilePathAndName)
-
-                lsFilePath = modFileIOUtils.FilePathFromPathAndName(asFilePathAndName(i), True)
-                lsFileName = modFileIOUtils.FileNameFromPathAndName(asFilePathAndName(i))
 
                 loFileInfo.Add(My.Computer.FileSystem.GetFileInfo(asFilePathAndName(i)))
 

@@ -8,10 +8,10 @@ Module modCheck5
     Friend Const csAppName As String = "Check5"
 
     Friend Const csWebPageBase As String = "http://www.Lorsaren.net"
-    Friend Const csReleaseNotesSuffix As String = "/documentation/Check5_Release_Log.txt"
     ''' <summary>
     ''' csReleaseNotesSuffix begins with a slash, so it can be appended straight to csWebPageBase.
     ''' </summary>
+    Friend Const csReleaseNotesSuffix As String = "/documentation/Check5_Release_Log.txt"
     Friend Const csWebPage As String = "http://www.Lorsaren.net/Check5.aspx"
     Friend Const csWebUpdateFile As String = "http://www.Lorsaren.net/Check5/Builds/ProgVersion.txt"
 
